@@ -1,0 +1,4 @@
+Partial Class frmPipedata
+    Inherits System.Windows.Forms.Form
+
+End Class
