@@ -89,7 +89,7 @@ Partial Module Module1
     ''' </summary>
     Public Sub LoadIcons()
         For i As Integer = 1 To TitleArrayQty
-            BMP(i) = Bitmap.FromFile("DataBase\" + Mid(ActiveTab, 1, 4) + "\" + TabArray(i) + ".png")
+            BMP(i) = Bitmap.FromFile("DataBase/" + Mid(ActiveTab, 1, 4) + "/" + TabArray(i) + ".png")
         Next i
         For T = 1 To TitleArrayQty
             If T = 1 Then frmPipedata.Combo1_Tab1.Image = BMP(1)

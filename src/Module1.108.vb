@@ -7,7 +7,7 @@ Imports System.Drawing.Drawing2D
 Partial Module Module1
 
     ''' <summary>
-    ''' Renders the current sketch into the off-screen bitmap b1 and then paints it onto frmCyvibex
+    ''' Renders the current sketch into the off-screen bitmap b1 and then paints it onto frmPipedata
     ''' in one call. The first pass draws the labels (colr 1, 99 and 6). The second draws the lines,
     ''' and on the "Ptem1" tab also the rating curve. Any error sets ActiveSub to the tab name
     ''' before ErrorCatch runs.
@@ -19,8 +19,8 @@ Partial Module Module1
             Call WhiteBlock()
             Dim TransparentBlue1 As Pen = New Pen(Color.White)
             Dim picGraph As Graphics
-            picGraph = frmCyvibex.CreateGraphics()
-            b1 = New Drawing.Bitmap(frmCyvibex.Width, frmCyvibex.Height, frmCyvibex.CreateGraphics)
+            picGraph = frmPipedata.CreateGraphics()
+            b1 = New Drawing.Bitmap(frmPipedata.Width, frmPipedata.Height, frmPipedata.CreateGraphics)
             picGraph = Graphics.FromImage(b1)
             Dim LabelFont As New Font("Verdana", 16, FontStyle.Bold)
             Dim BigLabelFont As New Font("Verdana", 28, FontStyle.Bold)
@@ -33,22 +33,22 @@ Partial Module Module1
             Dim GraphLine2 As New Pen(Color.FromArgb(41, 140, 222), 0)
             GoldenRatio = 0.6466
             picGraph.RotateTransform(0)
-            FormWidth1 = frmCyvibex.Width
-            FormHeight1 = frmCyvibex.Height
+            FormWidth1 = frmPipedata.Width
+            FormHeight1 = frmPipedata.Height
             frmRatio = FormHeight1 / FormWidth1
             ' 690 / 1067 is about 0.6466, so Factor scales the 1067 x 690 layout by whichever form
             ' side limits it. For a 1600 x 800 form the ratio is 0.5, so Factor = 800 / 690, about
             ' 1.159, and ScaleFactor is about 0.696. At exactly 0.6466 neither branch runs and
             ' Factor keeps its earlier value.
             If frmRatio > GoldenRatio Then
-                Factor = (frmCyvibex.Width) / 1067
+                Factor = (frmPipedata.Width) / 1067
             End If
             If frmRatio < GoldenRatio Then
-                Factor = (frmCyvibex.Height) / 690
+                Factor = (frmPipedata.Height) / 690
             End If
             ScaleFactor = 0.6 * Factor
-            FormWidth1 = frmCyvibex.Width
-            FormHeight1 = frmCyvibex.Height
+            FormWidth1 = frmPipedata.Width
+            FormHeight1 = frmPipedata.Height
             frmRatio = FormHeight1 / FormWidth1
             ' Translate comes before Scale, so with the default prepend order these offsets are in
             ' form pixels and are not scaled.
@@ -241,7 +241,7 @@ Jump15:
             TransparentBlue1.Dispose() : TransparentBlue1 = Nothing
             picGraph.Dispose()
             picGraph = Nothing
-            frmCyvibex.CreateGraphics.DrawImage(b1, 0, 0)
+            frmPipedata.CreateGraphics.DrawImage(b1, 0, 0)
 Jump1:
         Catch
             ActiveSub = ActiveTab

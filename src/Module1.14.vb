@@ -47,7 +47,6 @@ Module Module1
     Public MainSizeGrtj2 As Integer
     Public MainSizeGrtj3 As Integer
     Public Title As String
-    Public ActiveDba(,,) As String
 
 #Region "Gasket Rings"
 

@@ -10,13 +10,13 @@ Partial Module Module1
     ''' </summary>
     Public Sub Fl6b2_Headers()
         Try
-            frmCyvibex.Label1.Text = DN & ActiveDba(1, MainSizeAPI, ListCol) & ListUnitsSign & NPS & " " & Title & " " & APIRatingMenuItem(APIRatingIndex)
+            frmPipedata.Label1.Text = DN & ActiveDba(1, MainSizeAPI, ListCol) & ListUnitsSign & NPS & " " & Title & " " & APIRatingMenuItem(APIRatingIndex)
             ' Val gives 0 for a blank or non-numeric cell. WeightFactor turns kg into lb, e.g.
             ' 10.5 * 2.20462 = 23.14851, rounded to 23.15.
             TempString = Math.Round(Val(ActiveDba(1, MainSizeAPI, 39)) * WeightFactor, 2)
-            frmCyvibex.Label2.Text = "Flange Wt =  " & TempString & " " & WeightSign
+            frmPipedata.Label2.Text = "Flange Wt =  " & TempString & " " & WeightSign
             TempString = Math.Round(Val(ActiveDba(1, MainSizeAPI, 41)) * WeightFactor, 2)
-            frmCyvibex.Label3.Text = "Studbolts and Nuts Wt =  " & TempString & " " & WeightSign
+            frmPipedata.Label3.Text = "Studbolts and Nuts Wt =  " & TempString & " " & WeightSign
 
             ' These cells get text added to what is already there, so a second call on the same
             ' loaded row adds another Inchsign.
@@ -31,20 +31,20 @@ Partial Module Module1
 
             ' Labels stack upward from the status strip with 8 px gaps. Each Top depends on the
             ' label set just before it, so keep the order 6, 5, 4.
-            frmCyvibex.Label6.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label6.Height - 8
-            frmCyvibex.Label6.Text = "StudBolt Size : " & ActiveDba(1, MainSizeAPI, 13) & """ UNC x " & ActiveDba(1, MainSizeAPI, 34) & Inchsign & " Long"
-            frmCyvibex.Label5.Top = frmCyvibex.Label6.Top - frmCyvibex.Label5.Height - 8
-            frmCyvibex.Label5.Text = "RTJ Distance Between Flgs : " & ActiveDba(1, MainSizeAPI, 27) & Inchsign & " (Ring type 'R'), or " &
+            frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
+            frmPipedata.Label6.Text = "StudBolt Size : " & ActiveDba(1, MainSizeAPI, 13) & """ UNC x " & ActiveDba(1, MainSizeAPI, 34) & Inchsign & " Long"
+            frmPipedata.Label5.Top = frmPipedata.Label6.Top - frmPipedata.Label5.Height - 8
+            frmPipedata.Label5.Text = "RTJ Distance Between Flgs : " & ActiveDba(1, MainSizeAPI, 27) & Inchsign & " (Ring type 'R'), or " &
                     ActiveDba(1, MainSizeAPI, 28) & Inchsign & " (Ring type 'RX')"
-            frmCyvibex.Label4.Top = frmCyvibex.Label5.Top - frmCyvibex.Label4.Height - 8
-            frmCyvibex.Label4.Text = "RTJ Ring No : " & ActiveDba(1, MainSizeAPI, 17)
+            frmPipedata.Label4.Top = frmPipedata.Label5.Top - frmPipedata.Label4.Height - 8
+            frmPipedata.Label4.Text = "RTJ Ring No : " & ActiveDba(1, MainSizeAPI, 17)
 
-            frmCyvibex.Label7.Text = ActivitySpecLong
-            frmCyvibex.Label7.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label7.Height - 8
+            frmPipedata.Label7.Text = ActivitySpecLong
+            frmPipedata.Label7.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label7.Height - 8
             ' Label7 takes the right half of the strip with an 8 px margin. For example, a strip
             ' at Left 0 and Width 800 gives Width 400 and Left 392.
-            frmCyvibex.Label7.Width = frmCyvibex.StatusStrip1.Width / 2
-            frmCyvibex.Label7.Left = frmCyvibex.StatusStrip1.Left + frmCyvibex.StatusStrip1.Width - frmCyvibex.Label7.Width - 8
+            frmPipedata.Label7.Width = frmPipedata.StatusStrip1.Width / 2
+            frmPipedata.Label7.Left = frmPipedata.StatusStrip1.Left + frmPipedata.StatusStrip1.Width - frmPipedata.Label7.Width - 8
 
         Catch ex As Exception
             ActiveSub = ActiveTab
@@ -115,9 +115,9 @@ Partial Module Module1
             If MainSize >= 18 And MainSize <= 20 Then FlreSmallSize = 12
             If MainSize >= 21 And MainSize <= 25 Then FlreSmallSize = 13
 
-            frmCyvibex.Btn1.ToolTipText = "Size"
-            frmCyvibex.Btn2.ToolTipText = "Small Size"
-            frmCyvibex.Btn3.ToolTipText = "ASME Class"
+            frmPipedata.Btn1.ToolTipText = "Size"
+            frmPipedata.Btn2.ToolTipText = "Small Size"
+            frmPipedata.Btn3.ToolTipText = "ASME Class"
             DesigBtns()
 
             ChkType = "U_C_Z_M"
@@ -189,9 +189,9 @@ Partial Module Module1
             If MainSize >= 18 And MainSize <= 20 Then FlreSmallSize = 12
             If MainSize >= 21 And MainSize <= 25 Then FlreSmallSize = 13
 
-            frmCyvibex.Btn1.ToolTipText = "Size"
-            frmCyvibex.Btn2.ToolTipText = "Small Size"
-            frmCyvibex.Btn3.ToolTipText = "ASME Class"
+            frmPipedata.Btn1.ToolTipText = "Size"
+            frmPipedata.Btn2.ToolTipText = "Small Size"
+            frmPipedata.Btn3.ToolTipText = "ASME Class"
             DesigBtns()
 
             If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then
@@ -212,10 +212,10 @@ Partial Module Module1
     Public Sub Flre1_Headers()
         Try
             ' The small end is read from row SmallSize, not FlreSmallSize.
-            frmCyvibex.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & " x " & ActiveDba(1, SmallSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
+            frmPipedata.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & " x " & ActiveDba(1, SmallSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
 
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 27)) * WeightFactor, 2)
-            frmCyvibex.Label2.Text = "Flange Wt =  " & TempString & " " & WeightSign
+            frmPipedata.Label2.Text = "Flange Wt =  " & TempString & " " & WeightSign
 
             ActiveDba(1, MainSize, 48) = ActiveDba(1, MainSize, 20) & " Holes"
             ActiveDba(1, MainSize, 49) = ActiveDba(1, MainSize, 25) & "" & """ Dia"
@@ -232,16 +232,16 @@ Partial Module Module1
             ActiveDba(1, MainSize, 34) = "23*"
 
 
-            frmCyvibex.Label2.Text = ""
-            frmCyvibex.Label3.Text = ""
-            frmCyvibex.Label4.Text = ""
-            frmCyvibex.Label5.Text = ""
-            frmCyvibex.Label6.Text = ""
+            frmPipedata.Label2.Text = ""
+            frmPipedata.Label3.Text = ""
+            frmPipedata.Label4.Text = ""
+            frmPipedata.Label5.Text = ""
+            frmPipedata.Label6.Text = ""
 
-            frmCyvibex.Label7.Text = ActivitySpecLong
-            frmCyvibex.Label7.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label7.Height - 8
-            frmCyvibex.Label7.Width = frmCyvibex.StatusStrip1.Width / 2
-            frmCyvibex.Label7.Left = frmCyvibex.StatusStrip1.Left + frmCyvibex.StatusStrip1.Width - frmCyvibex.Label7.Width - 8
+            frmPipedata.Label7.Text = ActivitySpecLong
+            frmPipedata.Label7.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label7.Height - 8
+            frmPipedata.Label7.Width = frmPipedata.StatusStrip1.Width / 2
+            frmPipedata.Label7.Left = frmPipedata.StatusStrip1.Left + frmPipedata.StatusStrip1.Width - frmPipedata.Label7.Width - 8
         Catch ex As Exception
             ActiveSub = ActiveTab
             ErrorCatch()
@@ -251,9 +251,9 @@ Partial Module Module1
 
     Public Sub Flre2_Headers()
         Try
-            frmCyvibex.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & " x " & ActiveDba(1, SmallSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
+            frmPipedata.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & " x " & ActiveDba(1, SmallSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 27)) * WeightFactor, 2)
-            frmCyvibex.Label2.Text = "Flange Wt =  " & TempString & " " & WeightSign
+            frmPipedata.Label2.Text = "Flange Wt =  " & TempString & " " & WeightSign
 
             ActiveDba(1, MainSize, 48) = ActiveDba(1, MainSize, 20) & " Holes"
             ActiveDba(1, MainSize, 49) = ActiveDba(1, MainSize, 25) & "" & """ Dia"
@@ -269,16 +269,16 @@ Partial Module Module1
             ActiveDba(1, MainSize, 34) = "23*"
 
 
-            frmCyvibex.Label2.Text = ""
-            frmCyvibex.Label3.Text = ""
-            frmCyvibex.Label4.Text = ""
-            frmCyvibex.Label5.Text = ""
-            frmCyvibex.Label6.Text = ""
+            frmPipedata.Label2.Text = ""
+            frmPipedata.Label3.Text = ""
+            frmPipedata.Label4.Text = ""
+            frmPipedata.Label5.Text = ""
+            frmPipedata.Label6.Text = ""
 
-            frmCyvibex.Label7.Text = ActivitySpecLong
-            frmCyvibex.Label7.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label7.Height - 8
-            frmCyvibex.Label7.Width = frmCyvibex.StatusStrip1.Width / 2
-            frmCyvibex.Label7.Left = frmCyvibex.StatusStrip1.Left + frmCyvibex.StatusStrip1.Width - frmCyvibex.Label7.Width - 8
+            frmPipedata.Label7.Text = ActivitySpecLong
+            frmPipedata.Label7.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label7.Height - 8
+            frmPipedata.Label7.Width = frmPipedata.StatusStrip1.Width / 2
+            frmPipedata.Label7.Left = frmPipedata.StatusStrip1.Left + frmPipedata.StatusStrip1.Width - frmPipedata.Label7.Width - 8
         Catch ex As Exception
             ActiveSub = ActiveTab
             ErrorCatch()
@@ -288,9 +288,9 @@ Partial Module Module1
 
     Public Sub Orif1_Headers()
         Try
-            frmCyvibex.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
+            frmPipedata.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 27)) * WeightFactor, 2)
-            frmCyvibex.Label2.Text = "Flange Wt =  " & TempString & " " & WeightSign
+            frmPipedata.Label2.Text = "Flange Wt =  " & TempString & " " & WeightSign
 
             ActiveDba(1, MainSize, 30) = "1/2" & """ NPT (TYP)"
             ActiveDba(1, MainSize, 31) = "PCD"
@@ -304,27 +304,27 @@ Partial Module Module1
             ' FaceIndex moves the column by face type. For example, FaceIndex 1 reads the bolt
             ' weight from column 40, and the stud length from column 23 below.
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 39 + FaceIndex)) * WeightFactor, 2)
-            frmCyvibex.Label3.Text = "S/Bolts and Nuts =  " & TempString & " " & WeightSign
+            frmPipedata.Label3.Text = "S/Bolts and Nuts =  " & TempString & " " & WeightSign
 
-            frmCyvibex.Label6.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label6.Height - 8
-            frmCyvibex.Label6.Text = "StudBolt Size : " & ActiveDba(1, MainSize, 21) & """ UNC  (or M" & ActiveDba(1, MainSize, 26) & ")  x " & ActiveDba(1, MainSize, 22 + FaceIndex) & Inchsign & " Long, plus orifice plate thickness"
+            frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
+            frmPipedata.Label6.Text = "StudBolt Size : " & ActiveDba(1, MainSize, 21) & """ UNC  (or M" & ActiveDba(1, MainSize, 26) & ")  x " & ActiveDba(1, MainSize, 22 + FaceIndex) & Inchsign & " Long, plus orifice plate thickness"
 
             ' For a face other than RTJ, Labels 4 and 5 are cleared but still moved, so the
             ' stacking stays the same.
-            If Face <> "RTJ" Then frmCyvibex.Label5.Text = ""
-            frmCyvibex.Label5.Top = frmCyvibex.Label6.Top - frmCyvibex.Label5.Height - 8
+            If Face <> "RTJ" Then frmPipedata.Label5.Text = ""
+            frmPipedata.Label5.Top = frmPipedata.Label6.Top - frmPipedata.Label5.Height - 8
             ' The RTJ gap is column 16 doubled, e.g. 0.25 gives 0.5, before the plate thickness is
             ' added.
-            If Face = "RTJ" Then frmCyvibex.Label5.Text = "RTJ Distance Between Flgs : " & Val(ActiveDba(1, MainSize, 16)) * 2 & Inchsign & ", plus orifice plate thickness"
+            If Face = "RTJ" Then frmPipedata.Label5.Text = "RTJ Distance Between Flgs : " & Val(ActiveDba(1, MainSize, 16)) * 2 & Inchsign & ", plus orifice plate thickness"
 
-            If Face <> "RTJ" Then frmCyvibex.Label4.Text = ""
-            frmCyvibex.Label4.Top = frmCyvibex.Label5.Top - frmCyvibex.Label4.Height - 8
-            If Face = "RTJ" Then frmCyvibex.Label4.Text = "RTJ Ring No : " & ActiveDba(1, MainSize, 15)
+            If Face <> "RTJ" Then frmPipedata.Label4.Text = ""
+            frmPipedata.Label4.Top = frmPipedata.Label5.Top - frmPipedata.Label4.Height - 8
+            If Face = "RTJ" Then frmPipedata.Label4.Text = "RTJ Ring No : " & ActiveDba(1, MainSize, 15)
 
-            frmCyvibex.Label7.Text = ActivitySpecLong
-            frmCyvibex.Label7.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label7.Height - 8
-            frmCyvibex.Label7.Width = frmCyvibex.StatusStrip1.Width / 2
-            frmCyvibex.Label7.Left = frmCyvibex.StatusStrip1.Left + frmCyvibex.StatusStrip1.Width - frmCyvibex.Label7.Width - 8
+            frmPipedata.Label7.Text = ActivitySpecLong
+            frmPipedata.Label7.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label7.Height - 8
+            frmPipedata.Label7.Width = frmPipedata.StatusStrip1.Width / 2
+            frmPipedata.Label7.Left = frmPipedata.StatusStrip1.Left + frmPipedata.StatusStrip1.Width - frmPipedata.Label7.Width - 8
         Catch ex As Exception
             ActiveSub = ActiveTab
             ErrorCatch()

@@ -167,7 +167,7 @@ Partial Module Module1
         ' characters of ActiveTab. For example, tab "ABCD12" gives "Database\ABCD\ABCD12.dxf". It
         ' is built between GetSubTab and DropSubTab, so it uses ActiveTab as it stands between
         ' those two calls.
-        A = "Database\" & Mid(ActiveTab, 1, 4) & "\" & ActiveTab & ".dxf"
+        A = "DataBase/" & Mid(ActiveTab, 1, 4) & "/" & ActiveTab & ".dxf"
         ' The doubled quotes wrap the path so spaces in it survive. Window style 1 opens the
         ' program normally with focus.
         Call Shell("C:\Program Files (x86)\ACad2000\acad.exe """ & A & """", 1)
@@ -179,7 +179,7 @@ Partial Module Module1
     Sub LoadIcon()
         On Error Resume Next
         Call GetSubTab()
-        A = "Database\" & Mid(ActiveTab, 1, 4) & "\" & ActiveTab & ".png"
+        A = "DataBase/" & Mid(ActiveTab, 1, 4) & "/" & ActiveTab & ".png"
         Call Shell("C:\Program Files (x86)\Paint Shop Pro 5\Psp.exe """ & A & """", 1)
         Call DropSubTab()
     End Sub
@@ -188,7 +188,7 @@ Partial Module Module1
     Sub ViewDataBase1()
         Try
             ' LoadExcel reads the module-level A, so A must hold the CSV path before the call.
-            A = "DataBase\" & DataFolder1 & "\" & DataBaseName1 & ".csv"
+            A = "DataBase/" & DataFolder1 & "/" & DataBaseName1 & ".csv"
             Call LoadExcel()
         Catch
             ActiveSub = ActiveTab
@@ -198,7 +198,7 @@ Partial Module Module1
 
     Sub ViewDataBase2()
         Try
-            A = "DataBase\" & DataFolder2 & "\" & DataBaseName2 & ".csv"
+            A = "DataBase/" & DataFolder2 & "/" & DataBaseName2 & ".csv"
             Call LoadExcel()
         Catch
             ActiveSub = ActiveTab
@@ -208,7 +208,7 @@ Partial Module Module1
 
     Sub ViewDataBase3()
         Try
-            A = "DataBase\" & DataFolder3 & "\" & DataBaseName3 & ".csv"
+            A = "DataBase/" & DataFolder3 & "/" & DataBaseName3 & ".csv"
             Call LoadExcel()
         Catch
             ActiveSub = ActiveTab
@@ -218,7 +218,7 @@ Partial Module Module1
 
     Sub ViewDataBase4()
         Try
-            A = "DataBase\" & DataFolder4 & "\" & DataBaseName4 & ".csv"
+            A = "DataBase/" & DataFolder4 & "/" & DataBaseName4 & ".csv"
             Call LoadExcel()
         Catch
             ActiveSub = ActiveTab

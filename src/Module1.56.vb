@@ -8,7 +8,7 @@ Partial Module Module1
     Sub LoadDataBase1()
         Try
             ' The path is relative, so it resolves against the current working directory.
-            If File.Exists("DataBase\" & DataFolder1 & "\" & DataBaseName1 & ".csv") = False Then
+            If File.Exists("DataBase/" & DataFolder1 & "/" & DataBaseName1 & ".csv") = False Then
                 LoadEmpty1()
                 Return
             End If
@@ -19,7 +19,7 @@ Partial Module Module1
             GetSubTab()
 
             c = 1
-            Using DBFile1 As New StreamReader("DataBase\" & DataFolder1 & "\" & DataBaseName1 & ".csv")
+            Using DBFile1 As New StreamReader("DataBase/" & DataFolder1 & "/" & DataBaseName1 & ".csv")
                 While DBFile1.Peek() > -1
 
 
@@ -170,7 +170,7 @@ Partial Module Module1
 
     Sub LoadDataBase2()
         Try
-            If File.Exists("DataBase\" & DataFolder2 & "\" & DataBaseName2 & ".csv") = False Then
+            If File.Exists("DataBase/" & DataFolder2 & "/" & DataBaseName2 & ".csv") = False Then
                 LoadEmpty2()
                 Return
             End If
@@ -179,7 +179,7 @@ Partial Module Module1
             GetSubTab()
 
             c = 1
-            Using DBFile1 As New StreamReader("DataBase\" & DataFolder2 & "\" & DataBaseName2 & ".csv")
+            Using DBFile1 As New StreamReader("DataBase/" & DataFolder2 & "/" & DataBaseName2 & ".csv")
                 While DBFile1.Peek() > -1
 
 
@@ -251,7 +251,7 @@ Partial Module Module1
 
     Sub LoadDataBase3()
         Try
-            If File.Exists("DataBase\" & DataFolder3 & "\" & DataBaseName3 & ".csv") = False Then
+            If File.Exists("DataBase/" & DataFolder3 & "/" & DataBaseName3 & ".csv") = False Then
                 LoadEmpty3()
                 Return
             End If
@@ -260,7 +260,7 @@ Partial Module Module1
             GetSubTab()
 
             c = 1
-            Using DBFile1 As New StreamReader("DataBase\" & DataFolder3 & "\" & DataBaseName3 & ".csv")
+            Using DBFile1 As New StreamReader("DataBase/" & DataFolder3 & "/" & DataBaseName3 & ".csv")
                 While DBFile1.Peek() > -1
 
 

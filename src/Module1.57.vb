@@ -1,7 +1,7 @@
 Partial Module Module1
     Sub LoadDataBase4()
         Try
-            If IO.File.Exists("DataBase\" & DataFolder4 & "\" & DataBaseName4 & ".csv") = False Then
+            If IO.File.Exists("DataBase/" & DataFolder4 & "/" & DataBaseName4 & ".csv") = False Then
                 LoadEmpty4()
                 Exit Sub
             End If
@@ -10,7 +10,7 @@ Partial Module Module1
             ' The first field of the first line gives the column count for the whole file. Every
             ' later line must have at least that many comma-separated fields, or the index error
             ' is caught below and the rest of the file is not loaded.
-            Using Reader As New IO.StreamReader("DataBase\" & DataFolder4 & "\" & DataBaseName4 & ".csv")
+            Using Reader As New IO.StreamReader("DataBase/" & DataFolder4 & "/" & DataBaseName4 & ".csv")
                 Do While Reader.Peek > -1
                     Dim line As String
                     line = Reader.ReadLine
@@ -61,7 +61,7 @@ Partial Module Module1
             c = 1
             ' This relative path is resolved against the current working directory, not the
             ' program folder.
-            Using Reader As New IO.StreamReader("Database\Gensets\Empty.csv")
+            Using Reader As New IO.StreamReader("DataBase/Gensets/Empty.csv")
                 Do While Reader.Peek > -1
                     Dim line As String
                     line = Reader.ReadLine
@@ -87,7 +87,7 @@ Partial Module Module1
         Try
             GetSubTab()
             c = 1
-            Using Reader As New IO.StreamReader("Database\Gensets\Empty.csv")
+            Using Reader As New IO.StreamReader("DataBase/Gensets/Empty.csv")
                 Do While Reader.Peek > -1
                     Dim line As String
                     line = Reader.ReadLine
@@ -113,7 +113,7 @@ Partial Module Module1
         Try
             GetSubTab()
             c = 1
-            Using Reader As New IO.StreamReader("Database\Gensets\Empty.csv")
+            Using Reader As New IO.StreamReader("DataBase/Gensets/Empty.csv")
                 Do While Reader.Peek > -1
                     Dim line As String
                     line = Reader.ReadLine
@@ -139,7 +139,7 @@ Partial Module Module1
         Try
             GetSubTab()
             c = 1
-            Using Reader As New IO.StreamReader("Database\Gensets\Empty.csv")
+            Using Reader As New IO.StreamReader("DataBase/Gensets/Empty.csv")
                 Do While Reader.Peek > -1
                     Dim line As String
                     line = Reader.ReadLine

@@ -1,13 +1,6 @@
 Module Module1
 
-    Public NPS, DN, ActivitySpecLong As String
     Public FaceIndex As Integer
-    Public TempString As String
-    Public WeightFactor
-    Public WeightSign As String
-    Public ListUnitsSign As String
-    Public ListCol
-    Public Inchsign As String
 
     Public Flange_wt As String
     Public Flange_Parell
@@ -21,12 +14,7 @@ Module Module1
     Public Flg_Stub_OD
     Public Flg_hole_dia
     Public Flg_hole_qty
-    Public ASMEClass, TempTab, Face, Sch, S As String
-    Public ActiveTab As String
-    Public ActiveSub As String
-    Public MainSize As Integer
-    Public Title As String
-    Public ActiveDba(,,) As String
+    Public ASMEClass, TempTab, Face As String
 
     ''' <summary>
     ''' Restores ActiveTab from TempTab, so TempTab must already hold the parent tab when this runs.

@@ -242,7 +242,7 @@ Partial Module Module1
             Dim FileReader As System.IO.StreamReader
             ' The path is relative to the working directory and the folder is the first four
             ' characters of ActiveTab, so "Flan12" opens DataBase\Flan\Flan12.dxf.
-            FileReader = New System.IO.StreamReader("DataBase\" & Mid(ActiveTab, 1, 4) & "\" & ActiveTab & ".dxf")
+            FileReader = New System.IO.StreamReader("DataBase/" & Mid(ActiveTab, 1, 4) & "/" & ActiveTab & ".dxf")
 
 
             Using (FileReader)

@@ -328,7 +328,7 @@ Partial Module Module1
         Try
             If LocalPathActive = True Then
                 ' This path is relative, so it resolves against the current working directory.
-                AnyPath = "Database\Gensets\DxfActiveTab.set"
+                AnyPath = "DataBase/Gensets/DxfActiveTab.set"
             Else
                 AnyPath = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.ProgramFiles & "\" & AppName & " " & VersionNumber, "DxfActiveTab.set")
             End If

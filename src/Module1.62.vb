@@ -108,7 +108,7 @@ Partial Module Module1
             c = 1
             ' This relative path resolves against the current working directory, not the
             ' executable's folder.
-            Using MyReader As New System.IO.StreamReader("Database\Gensets\Sectors.set")
+            Using MyReader As New System.IO.StreamReader("DataBase/Gensets/Sectors.set")
                 ' Each line read moves c on by one, so sector names land at odd indices (1, 3,
                 ' 5...) and quantities at even ones. Six lines end with c = 7 and SectorQty = 3.
                 Do While MyReader.Peek() > -1

@@ -1,34 +1,7 @@
 Module Module1
 
-    Public A As String
-    Public NPS As String
-    Public DN As String
-    Public ChkType As Object
     Public ValveClass As String
-    Public Weight As Single
-    Public ActivitySpecLong As String
-    Public TabbQty As Object
-    Public TabbCount As Object
-    Public Sensor1 As Object
-    Public TempString As String
-    Public WeightFactor As Object
-    Public WeightSign As String
-    Public ListUnitsSign As String
-    Public ListCol As Object
-    Public Units As String
-    Public Inchsign As String
-    Public DataFolder1 As String
-    Public DataBaseName1 As String
-    Public ASMEClass As String
-    Public LineQtyDbase1 As Object
-    Public SubTab As String
-    Public ActiveTab As String
-    Public ActiveSub As String
-    Public MainSize As Integer
-    Public Title As String
     Public MinMainSize As Object
-    Public ASMEClassEnabled() As Boolean
-    Public ActiveDba(,,) As String
 
     ''' <summary>
     ''' Picks the Vlv5 table for the current units and ASMEClass, keeps MainSize inside it, and

@@ -28,7 +28,7 @@ Partial Module Module1
     Public Sub LoadCoverterList()
         Try
             c = 1
-            Using reader As StreamReader = New StreamReader("DataBase\" & DataFolder1 & "\ConverterList.csv")
+            Using reader As StreamReader = New StreamReader("DataBase/" & DataFolder1 & "/ConverterList.csv")
 
                 ' Each line fills one row: the first two comma fields go to columns 1 and 2, and
                 ' any extra fields are dropped. A line with fewer than two fields throws. The
@@ -64,7 +64,7 @@ Partial Module Module1
     Public Sub LoadWallThicknessConverter()
         Try
             c = 1
-            Using reader As StreamReader = New StreamReader("DataBase\" & DataFolder1 & "\WallThicknessConverter.csv")
+            Using reader As StreamReader = New StreamReader("DataBase/" & DataFolder1 & "/WallThicknessConverter.csv")
 
                 Do While reader.Peek > -1
                     something = reader.ReadLine

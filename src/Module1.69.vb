@@ -5,28 +5,13 @@
 ''' </summary>
 Module Module1
 
-    Public MainSize As Integer
     Public SmallSize As Integer
-    Public NPS As String
-    Public DN As String
-    Public Weight As Single
-    Public TempString As String
-    Public Sch As String
     Public Rating As String
-    Public Title As String
     Public AnyInt
-    Public WeightFactor
-    Public WeightSign As String
-    Public ListUnitsSign As String
-    Public ListCol
-    Public ActivitySpecLong As String
     ''' <summary>
     ''' Indexed as (table, size row, column). Table 1 is read with MainSize and SmallSize, table 2
     ''' with SmallSize, and table 3 with MainSize.
     ''' </summary>
-    Public ActiveDba(,,) As String
-    Public ActiveTab As String
-    Public ActiveSub As String
 
 
     Sub Wbol1_Headers()

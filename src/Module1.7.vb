@@ -10,20 +10,15 @@ Module Module1
   Public PipeNominalBore As String
   Public ShortVersionNumber As String
   Public AppName As String
-  Public SmallSize As Integer 'Used in the Tube Sizing and Group Pressure Drop modules
   Public ActivityTitle As String
 
   ' This variable is used to determine which tab needs to be invoked based on the last tab picked in the tab list
-  Public ActiveTab As String
   ' Variables used to store parameters shared between subs but from different tabs
-  Public ActiveSub As String 'used to record the active sub in event of error
-  Public MainSize As Integer
   ''' <summary>
   ''' History of visited tab codes, used from index 1 to TabListQty. Clicker never reads or writes
   ''' slot 0. The array must have room for one more entry before Clicker appends one, or the append
   ''' throws and control passes to ErrorCatch.
   ''' </summary>
-  Public TabListTab() As Object
 
   ''' <summary>
   ''' Records ActiveTab in the history and refreshes the navigation items, title, checks and toolbar

@@ -2,40 +2,26 @@ Imports Microsoft.VisualBasic.ControlChars
 
 Module Module1
 
-    Public InsThkMenuItem() As String
     ''' <summary>
     ''' Indexed (1, row, column) here, with the row always MainSize. Column 1 holds the nominal size
     ''' text, 3 the OD in mm and 4 the wall thickness. Columns 7 to 20 are overwritten with results.
     ''' </summary>
-    Public ActiveDba(,,) As String
-    Public A As String 'Width of model 
     Public AnyInt2
-    Public NPS, DN, Material, TempSign As String
-    Public AmbTemp, DesTemp, Length As Single
+    Public Material, TempSign As String
+    Public AmbTemp, DesTemp As Single
     Public LimitedBy As String
-    Public DefMax, Rad
+    Public DefMax
     Public e As Single
     Public Total_Wt_Mtr
     Public InsulationDensity, OD1, OD2, Area, Volume As Single
     Public Insul_Wt_Mtr
-    Public I, Kg_Per_WtrMtr, Kg_Per_Mtr, vol, OD
-    Public ID As Single
+    Public I, Kg_Per_WtrMtr, Kg_Per_Mtr, vol
     Public YoungsModulus_Imperial, LimitingStress_Imperial, Density_Imperial
     Public YoungsModulus, LimitingStress, Density
 
     Public FullorEmpty, Ans1, Ans2, Ans3 As String
     Public InsThkIndex As Integer
-    Public DimFactor
-    Public ActivitySpecLong As String
-    Public AnyInt, TabbQty, TabbCount, Sensor1
-    Public TempString, ListUnitsSign As String
-    Public ListCol
-    Public Units, Inchsign, DataFolder1, DataBaseName1 As String
-    Public xx, LineQtyDbase1
-    Public Sch, SubTab, ActiveTab, ActiveSub As String
-    Public MainSize As Integer
-    Public Title As String
-    Public MinMainSize
+    Public xx
 
 
     Sub Span2_Headers()

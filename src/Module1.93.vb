@@ -7,17 +7,13 @@ Module Module1
     Public SearchFileQty
     Public ColCount
 
-    Public e As Single
 
-    Public I
 
     Public Any_x
 
     Public sc
 
-    Public A As String
-    Public B As String
-    Public S As String
+    Public B As Integer
 
     Public something As String
     Public something2() As String
@@ -26,12 +22,7 @@ Module Module1
 
     Public c
 
-    Public ActiveTab As String
-    Public ActiveSub As String
 
-    Public Gap(,) As Object
-    Public SearchTab() As Object
-    Public SearchRef(,) As Object
 
     ''' <summary>
     ''' Mirrors each letter and digit within its own range: A and Z swap, a and z swap, 0 and 9
@@ -190,7 +181,7 @@ Module Module1
             Any_x = 1
             c = 1
 
-            Using SR As New IO.StreamReader("Database\Gensets\SearchFile.csv")
+            Using SR As New IO.StreamReader("DataBase/Gensets/SearchFile.csv")
 
                 Do While SR.Peek > -1
                     something = SR.ReadLine()
@@ -230,7 +221,7 @@ Module Module1
             Any_x = 1
             c = 1
 
-            Using SR As New IO.StreamReader("Database\Gensets\GapFile.csv")
+            Using SR As New IO.StreamReader("DataBase/Gensets/GapFile.csv")
 
                 Do While SR.Peek > -1
                     something = SR.ReadLine()

@@ -208,7 +208,7 @@ Partial Module Module1
         Try
             Dim startInfo = New ProcessStartInfo()
             ' This relative path resolves against the current working directory.
-            startInfo.FileName = "Database\Gensets\Windat.exe"
+            startInfo.FileName = "DataBase/Gensets/Windat.exe"
             startInfo.Arguments = ""
             Process.Start(startInfo)
         Catch

@@ -57,51 +57,51 @@ Partial Module Module1
             End If
             DesigSwageSmallSizeList()
             '''' Size Button ToolTip Title Set
-            frmCyvibex.Btn1.ToolTipText = "Nominal Bore"
-            frmCyvibex.Btn2.ToolTipText = "Reduced Size"
+            frmPipedata.Btn1.ToolTipText = "Nominal Bore"
+            frmPipedata.Btn2.ToolTipText = "Reduced Size"
 
             '''' Schedule Tooltip Title Set
-            frmCyvibex.Btn3.ToolTipText = "Schedule"
+            frmPipedata.Btn3.ToolTipText = "Schedule"
             ' DesigBtns runs before the enable settings below, so within this sub those settings
             ' decide which schedule buttons can be clicked.
             DesigBtns()
             '' _____________Hide Unused Schedules___________
             ChkType = "U_S_Z" '   3x2 is not available in Schedules   B36,19,10
             '' _____________Hide Unused Schedules___________
-            frmCyvibex.Btn3_1.Enabled = False
+            frmPipedata.Btn3_1.Enabled = False
             ' Buttons 8, 9, 12, 13, 17 and 18 stay enabled. ScheduleEnabled entries 8, 12, 17 and
             ' 18 are not written here and keep their earlier values.
             ScheduleEnabled(1) = False
-            frmCyvibex.Btn3_2.Enabled = False
+            frmPipedata.Btn3_2.Enabled = False
             ScheduleEnabled(2) = False
-            frmCyvibex.Btn3_3.Enabled = False
+            frmPipedata.Btn3_3.Enabled = False
             ScheduleEnabled(3) = False
-            frmCyvibex.Btn3_4.Enabled = False
+            frmPipedata.Btn3_4.Enabled = False
             ScheduleEnabled(4) = False
-            frmCyvibex.Btn3_5.Enabled = False
+            frmPipedata.Btn3_5.Enabled = False
             ScheduleEnabled(5) = False
-            frmCyvibex.Btn3_6.Enabled = False
+            frmPipedata.Btn3_6.Enabled = False
             ScheduleEnabled(6) = False
-            frmCyvibex.Btn3_7.Enabled = False
+            frmPipedata.Btn3_7.Enabled = False
             ScheduleEnabled(7) = False
-            frmCyvibex.Btn3_8.Enabled = True
-            frmCyvibex.Btn3_9.Enabled = True
+            frmPipedata.Btn3_8.Enabled = True
+            frmPipedata.Btn3_9.Enabled = True
             ScheduleEnabled(9) = False
-            frmCyvibex.Btn3_10.Enabled = False
+            frmPipedata.Btn3_10.Enabled = False
             ScheduleEnabled(10) = False
-            frmCyvibex.Btn3_11.Enabled = False
+            frmPipedata.Btn3_11.Enabled = False
             ScheduleEnabled(11) = False
-            frmCyvibex.Btn3_12.Enabled = True
-            frmCyvibex.Btn3_13.Enabled = True
+            frmPipedata.Btn3_12.Enabled = True
+            frmPipedata.Btn3_13.Enabled = True
             ScheduleEnabled(13) = False    ' XS
-            frmCyvibex.Btn3_14.Enabled = False
+            frmPipedata.Btn3_14.Enabled = False
             ScheduleEnabled(14) = False
-            frmCyvibex.Btn3_15.Enabled = False
+            frmPipedata.Btn3_15.Enabled = False
             ScheduleEnabled(15) = False
-            frmCyvibex.Btn3_16.Enabled = False
+            frmPipedata.Btn3_16.Enabled = False
             ScheduleEnabled(16) = False
-            frmCyvibex.Btn3_17.Enabled = True
-            frmCyvibex.Btn3_18.Enabled = True
+            frmPipedata.Btn3_17.Enabled = True
+            frmPipedata.Btn3_18.Enabled = True
 
             ' Any exception in the steps above goes to the Catch, and the headers and GotoForm are
             ' then skipped.
@@ -157,47 +157,47 @@ Partial Module Module1
             End If
             DesigSwageSmallSizeList()
             '''' Size Button ToolTip Title Set
-            frmCyvibex.Btn1.ToolTipText = "Nominal Bore"
-            frmCyvibex.Btn2.ToolTipText = "Reduced Size"
+            frmPipedata.Btn1.ToolTipText = "Nominal Bore"
+            frmPipedata.Btn2.ToolTipText = "Reduced Size"
 
             '''' Schedule Tooltip Title Set
-            frmCyvibex.Btn3.ToolTipText = "Schedule"
+            frmPipedata.Btn3.ToolTipText = "Schedule"
             DesigBtns()
             '' _____________Hide Unused Schedules___________
             ChkType = "U_R_Z" '   3x2 is not available in Schedules   B36,19,10
             '' _____________Hide Unused Schedules___________
-            frmCyvibex.Btn3_1.Enabled = False
+            frmPipedata.Btn3_1.Enabled = False
             ScheduleEnabled(1) = False
-            frmCyvibex.Btn3_2.Enabled = False
+            frmPipedata.Btn3_2.Enabled = False
             ScheduleEnabled(2) = False
-            frmCyvibex.Btn3_3.Enabled = False
+            frmPipedata.Btn3_3.Enabled = False
             ScheduleEnabled(3) = False
-            frmCyvibex.Btn3_4.Enabled = False
+            frmPipedata.Btn3_4.Enabled = False
             ScheduleEnabled(4) = False
-            frmCyvibex.Btn3_5.Enabled = False
+            frmPipedata.Btn3_5.Enabled = False
             ScheduleEnabled(5) = False
-            frmCyvibex.Btn3_6.Enabled = False
+            frmPipedata.Btn3_6.Enabled = False
             ScheduleEnabled(6) = False
-            frmCyvibex.Btn3_7.Enabled = False
+            frmPipedata.Btn3_7.Enabled = False
             ScheduleEnabled(7) = False
-            frmCyvibex.Btn3_8.Enabled = True
-            frmCyvibex.Btn3_9.Enabled = True
+            frmPipedata.Btn3_8.Enabled = True
+            frmPipedata.Btn3_9.Enabled = True
             ScheduleEnabled(9) = False
-            frmCyvibex.Btn3_10.Enabled = False
+            frmPipedata.Btn3_10.Enabled = False
             ScheduleEnabled(10) = False
-            frmCyvibex.Btn3_11.Enabled = False
+            frmPipedata.Btn3_11.Enabled = False
             ScheduleEnabled(11) = False
-            frmCyvibex.Btn3_12.Enabled = True
-            frmCyvibex.Btn3_13.Enabled = True
+            frmPipedata.Btn3_12.Enabled = True
+            frmPipedata.Btn3_13.Enabled = True
             ScheduleEnabled(13) = False    ' XS
-            frmCyvibex.Btn3_14.Enabled = False
+            frmPipedata.Btn3_14.Enabled = False
             ScheduleEnabled(14) = False
-            frmCyvibex.Btn3_15.Enabled = False
+            frmPipedata.Btn3_15.Enabled = False
             ScheduleEnabled(15) = False
-            frmCyvibex.Btn3_16.Enabled = False
+            frmPipedata.Btn3_16.Enabled = False
             ScheduleEnabled(16) = False
-            frmCyvibex.Btn3_17.Enabled = True
-            frmCyvibex.Btn3_18.Enabled = True
+            frmPipedata.Btn3_17.Enabled = True
+            frmPipedata.Btn3_18.Enabled = True
 
             ' A blank or "N/A" in column Sensor1 (3) of row MainSize counts as unavailable. The
             ' error message is shown and GotoForm is not called.
@@ -256,47 +256,47 @@ Partial Module Module1
 
             ' Btn2 is the schedule button here. The Btn2_n group gets the same enable pattern that
             ' Btn3_n gets in Fswa1 and Fswa2.
-            frmCyvibex.Btn1.ToolTipText = "Size"
+            frmPipedata.Btn1.ToolTipText = "Size"
 
             '''' Schedule Tooltip Title Set
-            frmCyvibex.Btn2.ToolTipText = "Schedule"
+            frmPipedata.Btn2.ToolTipText = "Schedule"
 
             DesigBtns()
             '' _____________Hide Unused Schedules___________
             ChkType = "U_R_Z" '   3x2 is not available in Schedules   B36,19,10
             '' _____________Hide Unused Schedules___________
-            frmCyvibex.Btn2_1.Enabled = False
+            frmPipedata.Btn2_1.Enabled = False
             ScheduleEnabled(1) = False
-            frmCyvibex.Btn2_2.Enabled = False
+            frmPipedata.Btn2_2.Enabled = False
             ScheduleEnabled(2) = False
-            frmCyvibex.Btn2_3.Enabled = False
+            frmPipedata.Btn2_3.Enabled = False
             ScheduleEnabled(3) = False
-            frmCyvibex.Btn2_4.Enabled = False
+            frmPipedata.Btn2_4.Enabled = False
             ScheduleEnabled(4) = False
-            frmCyvibex.Btn2_5.Enabled = False
+            frmPipedata.Btn2_5.Enabled = False
             ScheduleEnabled(5) = False
-            frmCyvibex.Btn2_6.Enabled = False
+            frmPipedata.Btn2_6.Enabled = False
             ScheduleEnabled(6) = False
-            frmCyvibex.Btn2_7.Enabled = False
+            frmPipedata.Btn2_7.Enabled = False
             ScheduleEnabled(7) = False
-            frmCyvibex.Btn2_8.Enabled = True
-            frmCyvibex.Btn2_9.Enabled = True
+            frmPipedata.Btn2_8.Enabled = True
+            frmPipedata.Btn2_9.Enabled = True
             ScheduleEnabled(9) = False
-            frmCyvibex.Btn2_10.Enabled = False
+            frmPipedata.Btn2_10.Enabled = False
             ScheduleEnabled(10) = False
-            frmCyvibex.Btn2_11.Enabled = False
+            frmPipedata.Btn2_11.Enabled = False
             ScheduleEnabled(11) = False
-            frmCyvibex.Btn2_12.Enabled = True
-            frmCyvibex.Btn2_13.Enabled = True
+            frmPipedata.Btn2_12.Enabled = True
+            frmPipedata.Btn2_13.Enabled = True
             ScheduleEnabled(13) = False    ' XS
-            frmCyvibex.Btn2_14.Enabled = False
+            frmPipedata.Btn2_14.Enabled = False
             ScheduleEnabled(14) = False
-            frmCyvibex.Btn2_15.Enabled = False
+            frmPipedata.Btn2_15.Enabled = False
             ScheduleEnabled(15) = False
-            frmCyvibex.Btn2_16.Enabled = False
+            frmPipedata.Btn2_16.Enabled = False
             ScheduleEnabled(16) = False
-            frmCyvibex.Btn2_17.Enabled = True
-            frmCyvibex.Btn2_18.Enabled = True
+            frmPipedata.Btn2_17.Enabled = True
+            frmPipedata.Btn2_18.Enabled = True
             If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then
                 ErrorMessageSizeRating()
             Else
@@ -373,7 +373,7 @@ Partial Module Module1
             Next
             ' The sizes come from row MainSize after the copy. When no row matched, the label
             ' shows that row's own sizes.
-            frmCyvibex.Label1.Text = DN & _
+            frmPipedata.Label1.Text = DN & _
                 ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " x " & _
                 DN & ActiveDba(1, MainSize, ListCol + 2) & ListUnitsSign & NPS & " " & Title & " Sch-" & Sch
             ' Column 16 now holds the weight for the chosen schedule. Val of a blank or
@@ -381,18 +381,18 @@ Partial Module Module1
             ' which rounds to 7.72 lb.
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 16)) * WeightFactor, 2)
             If TempString = "0" Then TempString = "N/A"
-            frmCyvibex.Label2.Text = "Weight =  " & TempString & " " & WeightSign
-            frmCyvibex.Label3.Text = ""
-            frmCyvibex.Label4.Text = ""
-            frmCyvibex.Label5.Text = ""
-            frmCyvibex.Label6.Text = ""
-            frmCyvibex.Label7.Text = ActivitySpecLong
+            frmPipedata.Label2.Text = "Weight =  " & TempString & " " & WeightSign
+            frmPipedata.Label3.Text = ""
+            frmPipedata.Label4.Text = ""
+            frmPipedata.Label5.Text = ""
+            frmPipedata.Label6.Text = ""
+            frmPipedata.Label7.Text = ActivitySpecLong
             ' Label7 sits 8 px above the status strip, is half the strip's width, and its right
             ' edge is 8 px inside the strip's right edge. A strip 800 wide at left 0 gives a width
             ' of 400 and a left of 392.
-            frmCyvibex.Label7.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label7.Height - 8
-            frmCyvibex.Label7.Width = frmCyvibex.StatusStrip1.Width / 2
-            frmCyvibex.Label7.Left = frmCyvibex.StatusStrip1.Left + frmCyvibex.StatusStrip1.Width - frmCyvibex.Label7.Width - 8
+            frmPipedata.Label7.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label7.Height - 8
+            frmPipedata.Label7.Width = frmPipedata.StatusStrip1.Width / 2
+            frmPipedata.Label7.Left = frmPipedata.StatusStrip1.Left + frmPipedata.StatusStrip1.Width - frmPipedata.Label7.Width - 8
         Catch
             ActiveSub = ActiveTab
             ErrorCatch()
@@ -449,20 +449,20 @@ Partial Module Module1
                     A = A
                 End If
             Next
-            frmCyvibex.Label1.Text = DN & _
+            frmPipedata.Label1.Text = DN & _
                 ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " x " & _
                 DN & ActiveDba(1, MainSize, ListCol + 2) & ListUnitsSign & NPS & " " & Title & " Sch-" & Sch
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 16)) * WeightFactor, 2)
             If TempString = "0" Then TempString = "N/A"
-            frmCyvibex.Label2.Text = "Weight =  " & TempString & " " & WeightSign
-            frmCyvibex.Label3.Text = ""
-            frmCyvibex.Label4.Text = ""
-            frmCyvibex.Label5.Text = ""
-            frmCyvibex.Label6.Text = ""
-            frmCyvibex.Label7.Text = ActivitySpecLong
-            frmCyvibex.Label7.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label7.Height - 8
-            frmCyvibex.Label7.Width = frmCyvibex.StatusStrip1.Width / 2
-            frmCyvibex.Label7.Left = frmCyvibex.StatusStrip1.Left + frmCyvibex.StatusStrip1.Width - frmCyvibex.Label7.Width - 8
+            frmPipedata.Label2.Text = "Weight =  " & TempString & " " & WeightSign
+            frmPipedata.Label3.Text = ""
+            frmPipedata.Label4.Text = ""
+            frmPipedata.Label5.Text = ""
+            frmPipedata.Label6.Text = ""
+            frmPipedata.Label7.Text = ActivitySpecLong
+            frmPipedata.Label7.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label7.Height - 8
+            frmPipedata.Label7.Width = frmPipedata.StatusStrip1.Width / 2
+            frmPipedata.Label7.Left = frmPipedata.StatusStrip1.Left + frmPipedata.StatusStrip1.Width - frmPipedata.Label7.Width - 8
         Catch
             ActiveSub = ActiveTab
             ErrorCatch()

@@ -356,6 +356,9 @@ Partial Module Module1
             ActiveSub = ActiveTab
             ErrorCatch()
         End Try
+        ' The message loop runs until the last open window closes.
+        AddHandler Application.Idle, Sub() If Application.OpenForms.Count = 0 Then Application.ExitThread()
+        Application.Run()
     End Sub
 
     Public Sub CheckForNormalLicFile()

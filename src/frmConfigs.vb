@@ -11,8 +11,8 @@ Public Class frmConfigs
         Me.Height = 440
         ' This centres the dialog on the main form. For example, a Top of 100 and a Height of 600
         ' gives 100 + 300 - 220 = 180.
-        Me.Top = frmCyvibex.Top + frmCyvibex.Height / 2 - Me.Height / 2
-        Me.Left = frmCyvibex.Left + frmCyvibex.Width / 2 - Me.Width / 2
+        Me.Top = frmPipedata.Top + frmPipedata.Height / 2 - Me.Height / 2
+        Me.Left = frmPipedata.Left + frmPipedata.Width / 2 - Me.Width / 2
 
         ' This removes the designer placeholder items before the unit-specific list is added.
         ComboBox1.Items.Clear()

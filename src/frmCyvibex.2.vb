@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Partial Public Class frmCyvibex
+Partial Public Class frmPipedata
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
@@ -9,14 +9,6 @@ Partial Public Class frmCyvibex
     ''' selection fields and then redraws the screen. WithEvents on these fields is what lets the
     ''' Handles clauses below attach to them.
     ''' </summary>
-    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
-    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents Label7 As System.Windows.Forms.Label
-    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusStrip2 As System.Windows.Forms.StatusStrip
-    Friend WithEvents Btn3 As System.Windows.Forms.ToolStripDropDownButton
-    Friend WithEvents Btn4 As System.Windows.Forms.ToolStripDropDownButton
-    Friend WithEvents Btn5 As System.Windows.Forms.ToolStripDropDownButton
 
     ''' <summary>
     ''' Each numbered entry only stores its number in ItemSelected and then calls Btn2Selected. The
@@ -726,10 +718,10 @@ Partial Public Class frmCyvibex
     ''' </summary>
     Private Sub ExitToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         On Error Resume Next
-        frmCyvibexTop = Me.Top
-        frmCyvibexLeft = Me.Left
-        frmCyvibexWidth = Me.Width
-        frmCyvibexHeight = Me.Height
+        frmPipedataTop = Me.Top
+        frmPipedataLeft = Me.Left
+        frmPipedataWidth = Me.Width
+        frmPipedataHeight = Me.Height
 
         Call SaveSizeAndLocation()
 
@@ -912,10 +904,10 @@ Partial Public Class frmCyvibex
             ' Only "Imperial" and "Metric" choose a file. Any other Units value leaves
             ' TextFilePath as it was from an earlier call.
             If Units = "Imperial" Then
-                TextFilePath = "Database\Gensets\ParametersImperial.txt"
+                TextFilePath = "DataBase/Gensets/ParametersImperial.txt"
             End If
             If Units = "Metric" Then
-                TextFilePath = "Database\Gensets\ParametersMetric.txt"
+                TextFilePath = "DataBase/Gensets/ParametersMetric.txt"
             End If
 
             Dim fileReader As String = TextFilePath
@@ -943,10 +935,10 @@ Partial Public Class frmCyvibex
             frmParameters.Size = New Size(300, 180)
 
             If Units = "Imperial" Then
-                TextFilePath = "Database\Gensets\ParametersProcessAreaSpansI.txt"
+                TextFilePath = "DataBase/Gensets/ParametersProcessAreaSpansI.txt"
             End If
             If Units = "Metric" Then
-                TextFilePath = "Database\Gensets\ParametersProcessAreaSpansM.txt"
+                TextFilePath = "DataBase/Gensets/ParametersProcessAreaSpansM.txt"
             End If
 
             Dim fileReader As String = TextFilePath

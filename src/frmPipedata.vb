@@ -21,19 +21,19 @@ Partial Public Class frmPipedata
         ' These paths are relative, so they resolve against the current working directory, not the
         ' folder of the executable. A missing file throws FileNotFoundException and Load stops
         ' there. Image.FromFile keeps each file locked until that image is disposed.
-        First_a_BMP = Image.FromFile("DataBase\Gensets\001_First_a.png")
-        First_b_BMP = Image.FromFile("DataBase\Gensets\001_First_b.png")
-        Back_a_BMP = Image.FromFile("DataBase\Gensets\002_Back_a.png")
-        Back_b_BMP = Image.FromFile("DataBase\Gensets\002_Back_b.png")
-        Forward_a_BMP = Image.FromFile("DataBase\Gensets\003_Forward_a.png")
-        Forward_b_BMP = Image.FromFile("DataBase\Gensets\003_Forward_b.png")
-        Last_a_BMP = Image.FromFile("DataBase\Gensets\004_Last_a.png")
-        Last_b_BMP = Image.FromFile("DataBase\Gensets\004_Last_b.png")
-        Combo1_Blank_220_BMP = Image.FromFile("DataBase\Gensets\005_Combo1_220.png")
-        Combo1_Blank_420_BMP = Image.FromFile("DataBase\Gensets\006_Combo1_420.png")
-        Combo1_Blank_275_BMP = Image.FromFile("DataBase\Gensets\007_Combo1_275.png")
-        Combo1_Blank_270_BMP = Image.FromFile("DataBase\Gensets\008_Combo1_270.png")
-        Combo1_Blank_150_BMP = Image.FromFile("DataBase\Gensets\009_Combo1_150.png")
+        First_a_BMP = Image.FromFile("DataBase/Gensets/001_First_a.png")
+        First_b_BMP = Image.FromFile("DataBase/Gensets/001_First_b.png")
+        Back_a_BMP = Image.FromFile("DataBase/Gensets/002_Back_a.png")
+        Back_b_BMP = Image.FromFile("DataBase/Gensets/002_Back_b.png")
+        Forward_a_BMP = Image.FromFile("DataBase/Gensets/003_Forward_a.png")
+        Forward_b_BMP = Image.FromFile("DataBase/Gensets/003_Forward_b.png")
+        Last_a_BMP = Image.FromFile("DataBase/Gensets/004_Last_a.png")
+        Last_b_BMP = Image.FromFile("DataBase/Gensets/004_Last_b.png")
+        Combo1_Blank_220_BMP = Image.FromFile("DataBase/Gensets/005_Combo1_220.png")
+        Combo1_Blank_420_BMP = Image.FromFile("DataBase/Gensets/006_Combo1_420.png")
+        Combo1_Blank_275_BMP = Image.FromFile("DataBase/Gensets/007_Combo1_275.png")
+        Combo1_Blank_270_BMP = Image.FromFile("DataBase/Gensets/008_Combo1_270.png")
+        Combo1_Blank_150_BMP = Image.FromFile("DataBase/Gensets/009_Combo1_150.png")
 
         ' Only an exact match of one of the three edition names changes the menus. Any other
         ' AppName leaves the menus as designed.

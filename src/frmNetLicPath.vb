@@ -1,0 +1,4 @@
+Public Class frmNetLicPath
+    Inherits System.Windows.Forms.Form
+
+End Class

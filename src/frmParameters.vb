@@ -1,0 +1,4 @@
+Public Class frmParameters
+    Inherits System.Windows.Forms.Form
+
+End Class

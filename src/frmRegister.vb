@@ -1,0 +1,4 @@
+Public Class frmRegister
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class frmStartup
+    Inherits System.Windows.Forms.Form
+
+End Class

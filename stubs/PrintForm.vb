@@ -1,0 +1,52 @@
+' Stand-in for Microsoft.VisualBasic.PowerPacks.Printing.PrintForm, which is not to be had here.
+' Only the members the main window uses. It renders the form into a bitmap and prints that image
+' through System.Drawing.Printing, following PrintAction (printer, file or preview).
+Imports System.ComponentModel
+Imports System.Drawing.Printing
+
+Namespace Global.Microsoft.VisualBasic.PowerPacks.Printing
+
+    Public Class PrintForm
+        Inherits Component
+
+        Public Property Form As Form
+        Public Property DocumentName As String = "document"
+        Public Property PrintAction As PrintAction = PrintAction.PrintToPrinter
+        Public Property PrinterSettings As New PrinterSettings
+        Public Property PrintFileName As String
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(container As IContainer)
+            container.Add(Me)
+        End Sub
+
+        Public Sub Print()
+            Dim image As New Bitmap(Form.Width, Form.Height)
+            Form.DrawToBitmap(image, New Rectangle(0, 0, Form.Width, Form.Height))
+            Dim document As New PrintDocument
+            document.DocumentName = DocumentName
+            document.PrinterSettings = PrinterSettings
+            If PrintAction = PrintAction.PrintToFile Then
+                PrinterSettings.PrintToFile = True
+                PrinterSettings.PrintFileName = PrintFileName
+            End If
+            AddHandler document.PrintPage,
+                Sub(sender As Object, e As PrintPageEventArgs)
+                    Dim scale As Single = Math.Min(1.0F, Math.Min(e.MarginBounds.Width / image.Width, e.MarginBounds.Height / image.Height))
+                    e.Graphics.DrawImage(image, e.MarginBounds.Left, e.MarginBounds.Top, image.Width * scale, image.Height * scale)
+                End Sub
+            If PrintAction = PrintAction.PrintToPreview Then
+                Using preview As New PrintPreviewDialog
+                    preview.Document = document
+                    preview.ShowDialog()
+                End Using
+            Else
+                document.Print()
+            End If
+            image.Dispose()
+        End Sub
+    End Class
+
+End Namespace
