@@ -431,8 +431,8 @@ Partial Module Module1
 
             Sensor1 = 3
             Call LoadDataBase1()
-            If MainSize > LineQtyDbase1 Then
-                MainSize = LineQtyDbase1
+            If MainSizeBS > LineQtyDbase1 Then
+                MainSizeBS = LineQtyDbase1
                 Call SaveSettings()
                 Call Clicker()
             End If
@@ -441,7 +441,7 @@ Partial Module Module1
             Call DesigBtns()
             ChkType = "U_T_Z"
 
-            If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then
+            If ActiveDba(1, MainSizeBS, Sensor1) = "" Or ActiveDba(1, MainSizeBS, Sensor1) = "N/A" Then
                 Call ErrorMessageSizeClassFaceType()
                 Exit Sub
             End If

@@ -74,7 +74,7 @@ Partial Module Module1
                 WeightSign = "lb"
                 ' Drops the last character of ASMEClass. An empty ASMEClass gives Mid a length of
                 ' -1, which throws, and the Catch below handles it.
-                DataBaseName1 = "Flg_Imperial_" & Mid(ASMEClass, 1, Len(ASMEClass) - 1)
+                DataBaseName1 = "FLG_Imperial_" & Mid(ASMEClass, 1, Len(ASMEClass) - 1)
             Else
                 Inchsign = ""
                 WeightFactor = 1
@@ -154,7 +154,7 @@ Partial Module Module1
                 Inchsign = """"
                 WeightFactor = 2.20462
                 WeightSign = "lb"
-                DataBaseName1 = "Flg_Imperial_" & Mid(ASMEClass, 1, Len(ASMEClass) - 1)
+                DataBaseName1 = "FLG_Imperial_" & Mid(ASMEClass, 1, Len(ASMEClass) - 1)
             Else
                 Inchsign = ""
                 WeightFactor = 1
