@@ -297,7 +297,7 @@ FoundSched:
             A = iSch(xxc)
             ' Only the imperial file of each schedule is read. Metric output is converted
             ' afterwards by the caller.
-            Using reader As System.IO.StreamReader = New System.IO.StreamReader("DataBase/Pipe/" & "PIPE_Imperial_" & iSch(xxc) & ".csv")
+            Using reader As System.IO.StreamReader = New System.IO.StreamReader("DataBase/Pipe/" & "Pipe_Imperial_" & iSch(xxc) & ".csv")
 
                 Do While reader.Peek() > -1
                     something = reader.ReadLine() ' 'read line and assign it to a variable
