@@ -292,6 +292,8 @@ Partial Module Module1
                     PipeWallThk = ConterterValue(Row, 2)
                 End If
             Next
+            ' Saved at once: the settings form reloads the settings before it saves them.
+            SavePipeWallThk()
         Catch
             ActiveSub = ActiveTab
             ErrorCatch()
@@ -305,6 +307,8 @@ Partial Module Module1
                     PipeWallThk = ConterterValue(Row, 1)
                 End If
             Next
+            ' Saved at once: the settings form reloads the settings before it saves them.
+            SavePipeWallThk()
         Catch
             ActiveSub = ActiveTab
             ErrorCatch()

@@ -1,0 +1,50 @@
+''' <summary>
+''' Pipe, welded branches, nuts and strainers: each section shows the values its tables hold.
+''' </summary>
+Public Class PipeTests
+    Inherits ProgramTest
+
+    ''' <summary>Starts from the default settings in the given unit system, sizes listed as NPS.</summary>
+    Private Shared Sub Start(units As String)
+        Module1.Units = units
+        Module1.ListUnits = "Inches"
+        Module1.DegUnits = "Fahrenheit"
+        Module1.Fractionize = "No"
+        Module1.GapIndex = 1
+        Module1.SaveConfigs()
+        Module1.LoadConfigs()
+        Module1.LoadSettings()
+    End Sub
+
+    <Fact>
+    Public Sub Pipe1_ShowsWeightOfChosenSizeAndSchedule()
+        Start("Metric")
+        Module1.Sch = "STD"
+        Module1.MainSize = 17
+        OpenTab("Pipe1")
+        Assert.Equal("", String.Join("|", Messages))
+        Assert.Equal("6""NPS  Sch-STD " & Module1.Title, MainWindow.Label1.Text)
+        Assert.Equal("Weight =  28.26 kg/m", MainWindow.Label2.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Piwt1_UnitSwitchConvertsWallThickness()
+        Start("Imperial")
+        Module1.PipeNominalBore = "6"
+        Module1.PipeWallThk = "0.280"
+        Module1.SaveSettings()
+        OpenTab("Piwt1")
+        Assert.Equal("6""NPS Pipe x 0.280"" Wall Thickness", MainWindow.Label1.Text)
+        Assert.Equal("Weight =  18.99 lb/ft", MainWindow.Label2.Text)
+
+        Dim settings = DrateNor.My.MyProject.Forms.frmConfigs
+        settings.Show()
+        settings.ISO_Metric.Checked = True
+        settings.Button4.PerformClick()
+
+        Assert.Equal("", String.Join("|", Messages))
+        Assert.Equal("7.11", Module1.PipeWallThk)
+        Assert.Equal("6""NPS Pipe x 7.11 Wall Thickness", MainWindow.Label1.Text)
+        Assert.Equal("Weight =  28.26 kg/m", MainWindow.Label2.Text)
+    End Sub
+End Class
