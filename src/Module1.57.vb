@@ -102,7 +102,7 @@ Partial Module Module1
                     c += 1
                 Loop
             End Using
-            LineQtyDbase1 = c - 1
+            LineQtyDbase2 = c - 1
             DropSubTab()
         Catch
             ActiveSub = "LoadEmpty2"
@@ -128,7 +128,7 @@ Partial Module Module1
                     c += 1
                 Loop
             End Using
-            LineQtyDbase1 = c - 1
+            LineQtyDbase3 = c - 1
             DropSubTab()
         Catch
             ActiveSub = "LoadEmpty3"
@@ -154,7 +154,7 @@ Partial Module Module1
                     c += 1
                 Loop
             End Using
-            LineQtyDbase1 = c - 1
+            LineQtyDbase4 = c - 1
             DropSubTab()
         Catch
             ActiveSub = "LoadEmpty4"
