@@ -191,12 +191,12 @@ Partial Module Module1
 				WeightSign = "lb"
 				' These tables exist only in class 150. The name does not use ASMEClass, and the
 				' class button is neither labelled nor restricted.
-				DataBaseName1 = "SrrA3_Imperial_150"
+				DataBaseName1 = "Srra3_Imperial_150"
 			Else
 				Inchsign = ""
 				WeightFactor = 1
 				WeightSign = "kg"
-				DataBaseName1 = "SrrA3_150"
+				DataBaseName1 = "Srra3_150"
 			End If
 			DataFolder1 = "Srra"
 			Sensor1 = 3
@@ -238,12 +238,12 @@ Partial Module Module1
 				Inchsign = Chr(34)
 				WeightFactor = 2.20462
 				WeightSign = "lb"
-				DataBaseName1 = "SrrA4_Imperial_150"
+				DataBaseName1 = "Srra4_Imperial_150"
 			Else
 				Inchsign = ""
 				WeightFactor = 1
 				WeightSign = "kg"
-				DataBaseName1 = "SrrA4_150"
+				DataBaseName1 = "Srra4_150"
 			End If
 			DataFolder1 = "Srra"
 			Sensor1 = 3
