@@ -47,4 +47,57 @@ Public Class PipeTests
         Assert.Equal("6""NPS Pipe x 7.11 Wall Thickness", MainWindow.Label1.Text)
         Assert.Equal("Weight =  28.26 kg/m", MainWindow.Label2.Text)
     End Sub
+
+    <Fact>
+    Public Sub Wbol1_ShowsWeldoletOfChosenBranchAndSchedule()
+        Start("Metric")
+        Module1.MainSize = 17
+        Module1.SmallSize = 11
+        Module1.Sch = "XS"
+        Module1.SaveSettings()
+        Module1.LoadSettings()
+        OpenTab("Wbol1")
+        Assert.Empty(Messages)
+        Assert.StartsWith("6"" x 2""NPS", MainWindow.Label1.Text)
+        Assert.EndsWith("Sch-XS", MainWindow.Label1.Text)
+        Assert.Equal("Weight = 1kg", MainWindow.Label2.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Wbol10_ClassWithoutTableKeepsTheChosenSize()
+        Start("Metric")
+        Module1.MainSize = 17
+        Module1.ASMEClass = "600#"
+        Module1.SaveSettings()
+        Module1.LoadSettings()
+        OpenTab("Wbol10")
+        Assert.Empty(Messages)
+        Assert.Equal(17, Module1.MainSize)
+        Assert.StartsWith("6""", MainWindow.Label1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub UncNuts_ShowWeightOfOneNutInPounds()
+        Start("Imperial")
+        Module1.UNC_NutSize = 5
+        Module1.SaveSettings()
+        Module1.LoadSettings()
+        MainWindow.UNCNutsToolStripMenuItem.PerformClick()
+        Assert.Empty(Messages)
+        Assert.Equal("Nuts2", Module1.ActiveTab)
+        Assert.Equal("3/4"" " & Module1.Title, MainWindow.Label1.Text)
+        Assert.Equal("Weight = 0.17lb", MainWindow.Label2.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Srra3_LoadsItsTableFromTheStrainerFolder()
+        Start("Metric")
+        Module1.MainSize = 11
+        Module1.SaveSettings()
+        Module1.LoadSettings()
+        OpenTab("Srra3")
+        Assert.Empty(Messages)
+        Assert.StartsWith("2""NPS", MainWindow.Label1.Text)
+        Assert.Equal("Weight = 4.5kg", MainWindow.Label2.Text)
+    End Sub
 End Class
