@@ -100,4 +100,19 @@ Public Class PipeTests
         Assert.StartsWith("2""NPS", MainWindow.Label1.Text)
         Assert.Equal("Weight = 4.5kg", MainWindow.Label2.Text)
     End Sub
+
+    <Fact>
+    Public Sub BathTubStrainer_ShowsNoLongOptionLeftFromTopHat()
+        Start("Metric")
+        Module1.MainSize = 17
+        Module1.ASMEClass = "150#"
+        Module1.SaveSettings()
+        Module1.LoadSettings()
+        MainWindow.StrainersTab4.PerformClick()
+        Assert.Equal("Weight Long Option = 5.6 kg", MainWindow.Label3.Text)
+        MainWindow.StrainersTab5.PerformClick()
+        Assert.Empty(Messages)
+        Assert.Equal("Weight = 4.9 kg", MainWindow.Label2.Text)
+        Assert.Equal("", MainWindow.Label3.Text)
+    End Sub
 End Class
