@@ -70,6 +70,9 @@ Partial Public Class frmPipedata
 
         Units = Units
         GapIndex = GapIndex
+        Call LoadGapFile()
+
+        Call CheckIsOnline()
 
         Call LoadSizeAndLocation()
 
