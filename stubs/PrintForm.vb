@@ -25,6 +25,7 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks.Printing
         Public Sub Print()
             Dim image As New Bitmap(Form.Width, Form.Height)
             Form.DrawToBitmap(image, New Rectangle(0, 0, Form.Width, Form.Height))
+            DrawChildren(Form, image, Point.Empty)
             Dim document As New PrintDocument
             document.DocumentName = DocumentName
             document.PrinterSettings = PrinterSettings
@@ -46,6 +47,19 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks.Printing
                 document.Print()
             End If
             image.Dispose()
+        End Sub
+
+        ' Mono's DrawToBitmap paints only the control itself, so each visible child is drawn on top
+        ' at its place, bottom of the z-order first.
+        Private Shared Sub DrawChildren(parent As Control, image As Bitmap, offset As Point)
+            For i As Integer = parent.Controls.Count - 1 To 0 Step -1
+                Dim child As Control = parent.Controls(i)
+                If child.Visible Then
+                    Dim at As New Point(offset.X + child.Left, offset.Y + child.Top)
+                    child.DrawToBitmap(image, New Rectangle(at, child.Size))
+                    DrawChildren(child, image, at)
+                End If
+            Next
         End Sub
     End Class
 
