@@ -33,6 +33,16 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks.Printing
                 PrinterSettings.PrintToFile = True
                 PrinterSettings.PrintFileName = PrintFileName
             End If
+            ' As Windows does, "Print to file" without a file name asks for one (Mono would crash on it).
+            If PrinterSettings.PrintToFile AndAlso String.IsNullOrEmpty(PrinterSettings.PrintFileName) Then
+                Using ask As New SaveFileDialog With {.Title = "Print to file", .FileName = DocumentName & ".ps"}
+                    If ask.ShowDialog() <> DialogResult.OK Then
+                        image.Dispose()
+                        Return
+                    End If
+                    PrinterSettings.PrintFileName = ask.FileName
+                End Using
+            End If
             AddHandler document.PrintPage,
                 Sub(sender As Object, e As PrintPageEventArgs)
                     Dim scale As Single = Math.Min(1.0F, Math.Min(e.MarginBounds.Width / image.Width, e.MarginBounds.Height / image.Height))
