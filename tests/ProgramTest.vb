@@ -32,7 +32,8 @@ Public MustInherit Class ProgramTest
     Private Shared Sub MessageWatcher_Tick(sender As Object, e As EventArgs) Handles MessageWatcher.Tick
         For Each form In Application.OpenForms.Cast(Of Form)().ToList()
             If form.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(String.Join(" ", form.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & form.Text)
+                Dim text = form.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(If(text Is Nothing, form.Text, CStr(text.GetValue(form))))
                 form.Close()
             End If
         Next
