@@ -94,6 +94,7 @@ Module Module1
         Ptem1()
       End If
       If ActiveTab = "Psiz1" Then Psiz1() ' "Pipe Sizing"
+      If ActiveTab = "Pwal1" Then Pwal1() ' "Wall Thickness"
       If ActiveTab = "Fxly1" Then Fxly1() ' "Pipe Fixity"
       If ActiveTab = "Fxly2" Then Fxly2() ' "Pipe Fixity (Rigid Elbows)"
       If ActiveTab = "Span1" Then Span1() ' "Pipe Span Lengths"

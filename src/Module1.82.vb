@@ -7,9 +7,9 @@ Partial Module Module1
             ' With Units other than "Metric" or "Imperial", the button text is left unchanged and
             ' only the status label is set.
             If Units = "Metric" Then
-                ' In metric the value is scaled before rounding. For example, a Flowrate of 100
-                ' gives 6.89475728, which shows as "7".
-                TempString = Flowrate * 0.0689475728
+                ' In metric the value is scaled from gpm to l/s before rounding. For example, a
+                ' Flowrate of 100 gives 6.30901964, which shows as "6".
+                TempString = Flowrate * FlowrateConverter
                 ' Math.Round uses banker's rounding, so 2.5 shows as "2" and 3.5 as "4".
                 frmPipedata.Btn3.Text = CStr(Math.Round(Val(TempString))) & " " & FlowRateSign
             End If

@@ -569,13 +569,25 @@ Partial Public Class frmPipedata
             frmDataInput_Fxly.Close()
             frmDataInput_Fxly.Show()
         End If
+        If Btn5.ShowDropDownArrow = False And Btn5.ToolTipText = "Corrosion Allowance" Then
+            ActiveData = "Corrosion Allowance"
+            frmDataInput_Fxly.Close()
+            frmDataInput_Fxly.Show()
+        End If
 
+    End Sub
+
+    Private Sub Btn6_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn6.Click
+        If Btn6.ShowDropDownArrow = False And Btn6.ToolTipText = "Mill Tolerance" Then
+            ActiveData = "Mill Tolerance"
+            frmDataInput_Fxly.Close()
+            frmDataInput_Fxly.Show()
+        End If
     End Sub
 
     ''' <summary>
     ''' The input form is closed on every click, before any test, so clicking Btn4 always clears an
-    ''' open input form. It opens again only on Fxly tabs. On a Pwal tab ActiveData is set, but no
-    ''' form is shown here.
+    ''' open input form. It opens again on Fxly tabs, and on a Pwal tab for the design temperature.
     ''' </summary>
     Private Sub Btn4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn4.Click
 
@@ -595,6 +607,7 @@ Partial Public Class frmPipedata
 
         If ActiveTab.StartsWith("Pwal") = True And Btn4.ShowDropDownArrow = False And Btn4.ToolTipText = "Design Temperature" Then
             ActiveData = "Design Temperature"
+            frmDataInput_Fxly.Show()
 
         End If
 
@@ -603,8 +616,8 @@ Partial Public Class frmPipedata
 
     ''' <summary>
     ''' Each test is separate, so more than one branch could run on one click. On tab Ptem1, a
-    ''' Temperature tooltip opens Form3 and not the Fxly input form. Design Pressure sets ActiveData
-    ''' only.
+    ''' Temperature tooltip opens Form3 and not the Fxly input form. Design Pressure (Pwal1) and Flow
+    ''' Rate (Psiz1) open the Fxly input form.
     ''' </summary>
     Private Sub Btn3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn3.Click
 
@@ -620,6 +633,13 @@ Partial Public Class frmPipedata
         End If
         If Btn3.ShowDropDownArrow = False And Btn3.ToolTipText = "Design Pressure" Then
             ActiveData = "Design Pressure"
+            frmDataInput_Fxly.Close()
+            frmDataInput_Fxly.Show()
+        End If
+        If Btn3.ShowDropDownArrow = False And Btn3.ToolTipText = "Flow Rate" Then
+            ActiveData = "Flow Rate"
+            frmDataInput_Fxly.Close()
+            frmDataInput_Fxly.Show()
         End If
 
     End Sub
@@ -887,16 +907,14 @@ Partial Public Class frmPipedata
     End Sub
 
     ''' <summary>
-    ''' Any open parameters window is closed first. Only tabs Span1 and Span2 open a new one, and on
-    ''' other tabs the click just closes it. The local frmParameters declared below hides the class
-    ''' name inside its block, so the dialog is a new instance.
+    ''' Any open parameters window is closed first. Only tabs Span1 and Span2 open it again, and on
+    ''' other tabs the click just closes it. The text read from the file is shown in the dialog.
     ''' </summary>
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
 
         frmParameters.Close()
 
         If ActiveTab = "Span1" Then
-            Dim frmParameters As New frmParameters
             frmParameters.Text = "Rack Span Parameters"
             frmParameters.FormBorderStyle = FormBorderStyle.FixedToolWindow
             frmParameters.Size = New Size(300, 180)
@@ -920,6 +938,7 @@ Partial Public Class frmPipedata
                     fileContents = fileContents & objReader.ReadLine() & vbNewLine
                 Loop
             End If
+            frmParameters.TextBox1.Text = fileContents
             ' ShowDialog is modal, so the main window waits until the parameters dialog is closed.
             frmParameters.ShowDialog()
 
@@ -929,7 +948,6 @@ Partial Public Class frmPipedata
         ' Same steps as Span1, using the process-area files.
         If ActiveTab = "Span2" Then
 
-            Dim frmParameters As New frmParameters
             frmParameters.Text = "Process Area Span Parameters"
             frmParameters.FormBorderStyle = FormBorderStyle.FixedToolWindow
             frmParameters.Size = New Size(300, 180)
@@ -949,6 +967,7 @@ Partial Public Class frmPipedata
                     fileContents = fileContents & objReader.ReadLine() & vbNewLine
                 Loop
             End If
+            frmParameters.TextBox1.Text = fileContents
             frmParameters.ShowDialog()
 
         End If

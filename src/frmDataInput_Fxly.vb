@@ -58,6 +58,25 @@ Public Class frmDataInput_Fxly
 
         End If
 
+        ' The wall thickness and pipe size inputs. Corrosion allowance is kept in inches and flow
+        ' rate in gpm, so both are shown here in the units in use.
+        If ActiveData = "Design Pressure" Then
+            Me.Text = "Design Pressure " & PressureSign
+            TextBox1.Text = DesignPressure
+        End If
+        If ActiveData = "Corrosion Allowance" Then
+            Me.Text = "Corrosion Allowance"
+            TextBox1.Text = Val(CorrosionAllowance) * InvDimFactor
+        End If
+        If ActiveData = "Mill Tolerance" Then
+            Me.Text = "Mill Tolerance %"
+            TextBox1.Text = Val(MillTolerance)
+        End If
+        If ActiveData = "Flow Rate" Then
+            Me.Text = "Flow Rate " & FlowRateSign
+            TextBox1.Text = Math.Round(Val(Flowrate) * FlowrateConverter, 2)
+        End If
+
     End Sub
 
 
@@ -305,6 +324,12 @@ Public Class frmDataInput_Fxly
 
 
             End If
+
+            ' Non-numeric text throws here, except for Mill Tolerance, which is read with Val.
+            If ActiveData = "Design Pressure" Then DesignPressure = TextBox1.Text
+            If ActiveData = "Corrosion Allowance" Then CorrosionAllowance = TextBox1.Text / InvDimFactor
+            If ActiveData = "Mill Tolerance" Then MillTolerance = TextBox1.Text
+            If ActiveData = "Flow Rate" Then Flowrate = TextBox1.Text / FlowrateConverter
 
             ' Close runs only after SaveSettings and Clicker return. An exception from either is
             ' caught below, so the dialog stays open and shows the range message.
