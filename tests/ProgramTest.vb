@@ -18,6 +18,9 @@ Public MustInherit Class ProgramTest
         CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DataBase"), Path.Combine(WorkFolder, "DataBase"))
         Environment.CurrentDirectory = WorkFolder
         Messages.Clear()
+        ' As at a program start: no main window yet, and its resize handler redraws only once its Load has run.
+        DrateNor.My.MyProject.Forms.frmPipedata = Nothing
+        Module1.StartUp = Nothing
         If Type.GetType("Mono.Runtime") IsNot Nothing Then
             Using software = Registry.CurrentUser.OpenSubKey("Software", True)
                 If software IsNot Nothing Then
