@@ -26,9 +26,10 @@ Public Class Form3
     End Sub
 
     ''' <summary>
-    ''' Handles OK. The range is that of the chart's temperature axis (0 to 500 C, 0 to 1000 F). A
-    ''' value out of range is blanked, which throws as in frmDataInput_Fxly, so the Catch shows the
-    ''' allowed range and the dialog stays open; non-numeric text throws in Int.
+    ''' Handles OK. The range runs from 0, where the chart's temperature axis starts, to the last
+    ''' temperature of the rating table loaded by Ptem1. A value out of range is blanked, which
+    ''' throws as in frmDataInput_Fxly, so the Catch shows the allowed range and the dialog stays
+    ''' open; non-numeric text throws in Int.
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
 
@@ -36,10 +37,10 @@ Public Class Form3
 
             If Units = "Metric" Then
                 TempMet = Int(TextBox1.Text)
-                If TempMet > 500 Or TempMet < 0 Then TempMet = ""
+                If TempMet > Val(ActiveDba(1, LineQtyDbase1, 1)) Or TempMet < 0 Then TempMet = ""
             Else
                 TempImp = Int(TextBox1.Text)
-                If TempImp > 1000 Or TempImp < 0 Then TempImp = ""
+                If TempImp > Val(ActiveDba(1, LineQtyDbase1, 1)) Or TempImp < 0 Then TempImp = ""
             End If
 
             SaveSettings()
@@ -50,9 +51,7 @@ Public Class Form3
 
         Catch
 
-            If Units = "Metric" Then MsgBox("Please enter a numerical value between 0 and +500")
-
-            If Units <> "Metric" Then MsgBox("Please enter a numerical value between 0 and +1000")
+            MsgBox("Please enter a numerical value between 0 and +" & ActiveDba(1, LineQtyDbase1, 1))
 
         End Try
 

@@ -123,7 +123,7 @@ Public Class CalculatorTests
         MainWindow.Btn3.PerformClick()
         TypeIntoTemperatureForm("600")
 
-        Assert.Contains(Messages, Function(m) m.Contains("Please enter a numerical value between 0 and +500"))
+        Assert.Contains(Messages, Function(m) m.Contains("Please enter a numerical value between 0 and +538"))
         Assert.True(Forms.Form3.Visible)
         Forms.Form3.Close()
     End Sub
