@@ -133,11 +133,11 @@ Partial Module Module1
     Public Sub LoadSizeAndLocation()
         Try
             frmPipedataTop = 0
-            ' GetValue returns the default "" when the value is missing.
-            frmPipedataTop = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Top", "")
-            frmPipedataLeft = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Left", "")
-            frmPipedataWidth = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Width", "")
-            frmPipedataHeight = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Height", "")
+            ' GetValue returns the default 0 when the value is missing.
+            frmPipedataTop = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Top", 0)
+            frmPipedataLeft = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Left", 0)
+            frmPipedataWidth = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Width", 0)
+            frmPipedataHeight = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Height", 0)
 
             ' A stored Top of 0 means there is no usable saved position. Defaults of 180, 400,
             ' 1120 x 840 are applied and saved.

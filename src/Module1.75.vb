@@ -47,7 +47,7 @@ Partial Module Module1
         Try
             SubTab = "Srrb1a"
             TabbCount = 1
-            TabbQty = 2
+            TabbQty = 3
             MinMainSize = 7
             LowerLimit = 3
             ' HigherLimit receives MainSize as it was before the range checks below change it.
@@ -129,7 +129,7 @@ Partial Module Module1
         Try
             SubTab = "Srrb2a"
             TabbCount = 2
-            TabbQty = 2
+            TabbQty = 3
             MinMainSize = 7
             LowerLimit = 3
             HigherLimit = MainSize
@@ -213,7 +213,7 @@ Partial Module Module1
         Try
             SubTab = "Srrb3a"
             TabbCount = 3
-            TabbQty = 2
+            TabbQty = 3
             ' This table starts at size 3, where the other strainer tabs start at 7.
             MinMainSize = 3
             LowerLimit = 3

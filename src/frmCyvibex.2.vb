@@ -543,6 +543,51 @@ Partial Public Class frmPipedata
         Btn5Selected()
     End Sub
 
+    Private Sub Btn6_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn6_1.Click
+        ItemSelected = 1
+        Btn6Selected()
+    End Sub
+
+    Private Sub Btn6_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn6_2.Click
+        ItemSelected = 2
+        Btn6Selected()
+    End Sub
+
+    Private Sub Btn6_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn6_3.Click
+        ItemSelected = 3
+        Btn6Selected()
+    End Sub
+
+    Private Sub Btn6_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn6_4.Click
+        ItemSelected = 4
+        Btn6Selected()
+    End Sub
+
+    Private Sub Btn6_5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn6_5.Click
+        ItemSelected = 5
+        Btn6Selected()
+    End Sub
+
+    Private Sub Btn6_6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn6_6.Click
+        ItemSelected = 6
+        Btn6Selected()
+    End Sub
+
+    Private Sub Btn6_7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn6_7.Click
+        ItemSelected = 7
+        Btn6Selected()
+    End Sub
+
+    Private Sub Btn6_8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn6_8.Click
+        ItemSelected = 8
+        Btn6Selected()
+    End Sub
+
+    Private Sub Btn6_9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn6_9.Click
+        ItemSelected = 9
+        Btn6Selected()
+    End Sub
+
     ''' <summary>
     ''' Acts only when Btn5 has no drop-down arrow. The tooltip text decides which data key is set.
     ''' The tests are exact string matches, so a tooltip that differs by one letter or space does

@@ -75,6 +75,7 @@ Partial Public Class frmPipedata
         Call CheckIsOnline()
 
         Call LoadSizeAndLocation()
+        If frmPipedataTop <> 0 Then Me.SetBounds(frmPipedataLeft, frmPipedataTop, frmPipedataWidth, frmPipedataHeight)
 
         Call DesigCombos()
 
@@ -85,6 +86,9 @@ Partial Public Class frmPipedata
         Call LoadActiveTab()
 
         Call LoadSettings()
+
+        Call LoadTabList()
+        Call LoadTabListIndex()
 
         Call Clicker()
 
