@@ -39,18 +39,18 @@ Partial Module Module1
         For countA = 1 To 10
             TabListTab(countA) = ""
         Next
-        ' Registry value names ignore case, so TabList1 reads what Tablist1 wrote. A missing value
+        ' The value names are spelled as SaveTablist writes them. A missing value
         ' returns the empty default.
-        TabListTab(1) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "TabList1", "")
-        TabListTab(2) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "TabList2", "")
-        TabListTab(3) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "TabList3", "")
-        TabListTab(4) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "TabList4", "")
-        TabListTab(5) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "TabList5", "")
-        TabListTab(6) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "TabList6", "")
-        TabListTab(7) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "TabList7", "")
-        TabListTab(8) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "TabList8", "")
-        TabListTab(9) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "TabList9", "")
-        TabListTab(10) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "TabList10", "")
+        TabListTab(1) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist1", "")
+        TabListTab(2) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist2", "")
+        TabListTab(3) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist3", "")
+        TabListTab(4) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist4", "")
+        TabListTab(5) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist5", "")
+        TabListTab(6) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist6", "")
+        TabListTab(7) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist7", "")
+        TabListTab(8) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist8", "")
+        TabListTab(9) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist9", "")
+        TabListTab(10) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist10", "")
         ' Only filled slots before the first blank are counted. With slots 1 to 3 filled and slot
         ' 4 blank, the count is 3.
         For countA = 1 To 10
