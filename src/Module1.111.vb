@@ -121,6 +121,15 @@ Partial Module Module1
                 If ActiveMenuItem.Text <> Title Then ActivityTitle = ActiveMenuItem.Text & " - " & Title
             End If
 
+            ' Each tab sub names the selectors it uses in their tooltips; DesigBtns hides a selector
+            ' whose tooltip still equals its own name, so the others are reset to their names here.
+            frmPipedata.Btn1.ToolTipText = "Btn1"
+            frmPipedata.Btn2.ToolTipText = "Btn2"
+            frmPipedata.Btn3.ToolTipText = "Btn3"
+            frmPipedata.Btn4.ToolTipText = "Btn4"
+            frmPipedata.Btn5.ToolTipText = "Btn5"
+            frmPipedata.Btn6.ToolTipText = "Btn6"
+
             ' The picker shows the active tab's title and lists the section's tabs; items past
             ' TitleArrayQty are emptied and hidden.
             frmPipedata.Combo1.Text = Title

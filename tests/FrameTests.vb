@@ -49,6 +49,7 @@ Public Class FrameTests
     <Fact>
     Public Sub TabTitleInCaptionHeaderAndPickerList()
         Selection()
+        OpenTab("Flan1")
         OpenTab("Flan3")
         Assert.EndsWith("ASME B16.5 Flanges - Blind Flange", MainWindow.Text)
         Assert.Equal("6""NPS Blind Flange 300# RF", MainWindow.Label1.Text)
@@ -59,6 +60,8 @@ Public Class FrameTests
         Assert.True(MainWindow.Combo1_Tab7.Available)
         Assert.False(MainWindow.Combo1_Tab8.Available)
         Assert.NotNull(MainWindow.Combo1_Tab7.Image)
+        Assert.True(MainWindow.Btn3.Available)
+        Assert.False(MainWindow.Btn4.Available)
         Assert.Empty(Messages)
     End Sub
 
