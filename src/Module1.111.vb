@@ -42,7 +42,7 @@ Partial Module Module1
                 Case "Flhb" : ActiveMenuItem = frmPipedata.FlangeTab10
                     Titles = "Hub and Clamp Connector"
                 Case "Flbs" : ActiveMenuItem = frmPipedata.FlangeTab11 : ActivitySpecLong = "BS 10"
-                    Titles = "Flange"
+                    Titles = "BS 10 Flange"
                 Case "Ftbw" : ActiveMenuItem = frmPipedata.FittingTab1 : ActivitySpecLong = "ASME B16.9"
                     Titles = "45 Degree Elbow|90 Degree Long Radius Elbow|180 Degree Long Radius Return|90 Degree Short Radius Elbow|180 Degree Short Radius Return|Straight Tee|Reducing Tee|Cap|Concentric Reducer|Eccentric Reducer|Lap Joint Stub End"
                 Case "Ftsc" : ActiveMenuItem = frmPipedata.FittingTab2 : ActivitySpecLong = "ASME B16.11"
