@@ -12,6 +12,7 @@ Partial Module Module1
     ''' the Label1 headers), ActivitySpecLong the section's standard (Label7) and ActivityTitle the
     ''' menu item text and the title (window caption, error message headers).
     ''' Spans, Pipe Flexibility and Nuts list both tabs, but each of them is shown on its own.
+    ''' Also resets the selector tooltips and loads the tab icons (LoadIcons, one PNG per listed tab).
     ''' </summary>
     Public Sub GetTitle()
         Try
@@ -110,10 +111,12 @@ Partial Module Module1
             Title = ""
             TitleArrayQty = 0
             For Each T In Split(Titles, "|")
-                TitleArrayQty = TitleArrayQty + 1
-                TabArray(TitleArrayQty) = Mid(ActiveTab, 1, 4) & TitleArrayQty
-                TitleArray(TitleArrayQty) = T
-                If TabArray(TitleArrayQty) = ActiveTab Then Title = T
+                If T <> "" Then
+                    TitleArrayQty = TitleArrayQty + 1
+                    TabArray(TitleArrayQty) = Mid(ActiveTab, 1, 4) & TitleArrayQty
+                    TitleArray(TitleArrayQty) = T
+                    If TabArray(TitleArrayQty) = ActiveTab Then Title = T
+                End If
             Next
 
             ActivityTitle = Title
