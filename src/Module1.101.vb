@@ -256,9 +256,9 @@ Partial Module Module1
     End Sub
     Sub CreateAppdataFolder()
         Try
-            If System.IO.Directory.Exists("C:\Users\" & UserName & "\AppData\" & "LocalGate") = False Then
+            If System.IO.Directory.Exists("C:/Users/" & UserName & "/AppData/" & "LocalGate") = False Then
 
-                System.IO.Directory.CreateDirectory("C:\Users\" & UserName & "\AppData\" & "LocalGate")
+                System.IO.Directory.CreateDirectory("C:/Users/" & UserName & "/AppData/" & "LocalGate")
             End If
             LocalGate = "OK"
         Catch

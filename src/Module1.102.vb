@@ -23,7 +23,7 @@ Partial Module Module1
     ''' </summary>
     Public Sub SaveInsDat2()
         Try
-            If System.IO.File.Exists(("C:\Users\" + UserName + "\AppData\LocalGate\RegValue.set")) Then Exit Sub
+            If System.IO.File.Exists(("C:/Users/" + UserName + "/AppData/LocalGate/RegValue.set")) Then Exit Sub
             InsDat2 = InsDat1
             Dim InsDat2Writer As System.IO.StreamWriter
             InsDat2Writer = My.Computer.FileSystem.OpenTextFileWriter(("C:\Users\" + UserName + "\AppData\LocalGate\RegValue.set"), True)

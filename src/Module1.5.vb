@@ -133,8 +133,8 @@ Partial Module Module1
     Public Sub LoadSizeAndLocation()
         Try
             frmPipedataTop = 0
-            ' GetValue returns the default "" when the value is missing.
-            frmPipedataTop = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Top", "")
+            ' GetValue returns the default 0 when the value is missing.
+            frmPipedataTop = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Top", 0)
             frmPipedataLeft = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Left", "")
             frmPipedataWidth = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Width", "")
             frmPipedataHeight = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\SizeAndLocation", "Height", "")

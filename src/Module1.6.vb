@@ -220,7 +220,7 @@ Partial Module Module1
             ListUnits = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\Configs", "ListUnits", "")
             DegUnits = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\Configs", "DegUnits", "")
             Fractionize = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\Configs", "Fractionize", "")
-            GapIndex = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\Configs", "GapIndex", "")
+            GapIndex = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\Configs", "GapIndex", 0)
 
             ' Only an empty Units triggers the full reset to the imperial defaults.
             If Units = "" Then

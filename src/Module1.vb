@@ -151,7 +151,7 @@ Partial Module Module1
             ' OpenSubKey returns Nothing when the key does not exist, and the GetValue call on it
             ' then throws. That case, an unreadable value and a value Date.Parse rejects all end
             ' in the Catch, which records today as the install date.
-            Dim AnyObject = My.Computer.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\WinStat15\", True).GetValue("RegValue")
+            Dim AnyObject = My.Computer.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\WinStat15", True).GetValue("RegValue")
             If AnyObject Is Nothing Then
                 YEAR = CStr(Now().Year)
                 MONTH = CStr(Now().Month)
@@ -314,6 +314,10 @@ Partial Module Module1
 
     Public Sub Main()
         Try
+            ' The edition and version name the settings and messages; the install date is kept
+            ' under the user's own folder, so UserName and that folder come before LoadInsDat1.
+            AppName = "Pipedata-Pro" : VersionNumber = "15.0" : ShortVersionNumber = "15"
+            My.User.InitializeWithWindowsUser() : GetUserName() : CreateAppdataFolder()
             LoadInsDat1()
             LoadInsDat2()
 

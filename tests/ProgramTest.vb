@@ -32,7 +32,9 @@ Public MustInherit Class ProgramTest
     Private Shared Sub MessageWatcher_Tick(sender As Object, e As EventArgs) Handles MessageWatcher.Tick
         For Each form In Application.OpenForms.Cast(Of Form)().ToList()
             If form.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(String.Join(" ", form.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & form.Text)
+                ' Mono's message box draws its text itself and keeps it in the field msgbox_text.
+                Dim text = form.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(form)
+                Messages.Add(text & " " & String.Join(" ", form.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & form.Text)
                 form.Close()
             End If
         Next
