@@ -11,6 +11,7 @@ Public Class StartupTests
 
     Private Const Gate As String = "HKEY_CURRENT_USER\Software\VB and VBA Program Settings\WinStat15\"
 
+    ''' <summary>Runs Main; act runs once the loop is idle, then every window closes and Main returns.</summary>
     Private Shared Sub StartProgram(act As Action)
         Dim failure As Exception = Nothing
         Dim handler As EventHandler = Nothing
@@ -39,6 +40,12 @@ Public Class StartupTests
     Private Shared ReadOnly Property KeyEntry As frmRegister
         Get
             Return DrateNor.My.MyProject.Forms.frmRegister
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property NetLicence As frmNetLicPath
+        Get
+            Return DrateNor.My.MyProject.Forms.frmNetLicPath
         End Get
     End Property
 
@@ -117,6 +124,21 @@ Public Class StartupTests
     End Sub
 
     <Fact>
+    Public Sub NetworkLicenceFileWithAWrongKey_IsRefusedAndForgotten()
+        Dim licence = Path.Combine(WorkFolder, "licence.txt")
+        System.IO.File.WriteAllText(licence, "1234-5678-9012-3456" & vbCrLf)
+        StartProgram(Sub()
+                         Gate_.Button3.PerformClick()
+                         NetLicence.TextBox1.Text = licence
+                         NetLicence.Button1.PerformClick()
+                         Assert.False(IsOpen("frmPipedata"))
+                     End Sub)
+        Assert.Contains(Messages, Function(m) m.StartsWith("The network licence file does not hold a valid licence key."))
+        Module1.LoadNetLicPath()
+        Assert.Equal("", Module1.NetLicPath)
+    End Sub
+
+    <Fact>
     Public Sub ExpiredTrial_DoesNotContinue()
         SetInstallDate(40)
         StartProgram(Sub()
@@ -145,6 +167,11 @@ Public Class StartupTests
                          Gate_.Button1.PerformClick()
                          Assert.True(IsOpen("frmPipedata"))
                          Assert.False(IsOpen("frmStartup"))
+                         ' The full edition's scheme: its ground colour, and the nuts and strainers menus
+                         ' that the two smaller editions hide.
+                         Assert.Equal(Drawing.ColorTranslator.FromHtml("#278CE1"), MainWindow.StatusStrip1.BackColor)
+                         Assert.True(MainWindow.mnuNuts.Available)
+                         Assert.True(MainWindow.mnuStrainers.Available)
                      End Sub)
         Assert.Empty(Messages)
     End Sub
