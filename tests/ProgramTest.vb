@@ -32,9 +32,8 @@ Public MustInherit Class ProgramTest
     Private Shared Sub MessageWatcher_Tick(sender As Object, e As EventArgs) Handles MessageWatcher.Tick
         For Each form In Application.OpenForms.Cast(Of Form)().ToList()
             If form.GetType().Name = "MessageBoxForm" Then
-                ' Mono's message box draws its text itself and keeps it in the field msgbox_text.
-                Dim text = form.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(form)
-                Messages.Add(text & " " & String.Join(" ", form.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & form.Text)
+                Dim text = form.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(If(text Is Nothing, form.Text, CStr(text.GetValue(form))))
                 form.Close()
             End If
         Next
