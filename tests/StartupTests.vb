@@ -28,6 +28,9 @@ Public Class StartupTests
                   End Sub
         AddHandler Application.Idle, handler
         Module1.Main()
+        ' The main window's Load marks the start as over; the next test builds a new main window,
+        ' which must find the program as it is before its first window.
+        Module1.StartUp = Nothing
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
