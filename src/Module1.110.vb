@@ -4,14 +4,14 @@ Partial Module Module1
     ''' Builds the 19-character KeyCode (dddd-dddd-dddd-dddd) from the registration details held
     ''' in Namee and Company, in the pattern of MakeKeyCodePipedataPlus: each letter counts
     ''' through the alphabet in a cycle of nine (A=9, B=1 … I=8, J=9 …), a space gives 8, and
-    ''' any other character leaves the seed digit unchanged. Check compares it with InputKeyCode.
+    ''' any other character, or a name or company shorter than eight characters, leaves that seed
+    ''' digit unchanged. Check compares it with InputKeyCode.
     ''' </summary>
     Public Sub MakeKeyCode()
         Try
             Dim Seed As String = "5647837829154637"
-            Dim Source As String = UCase(Mid(Namee & Space(8), 1, 8) & Mid(Company & Space(8), 1, 8))
             For I As Integer = 1 To 16
-                Dim Ch As String = Mid(Source, I, 1)
+                Dim Ch As String = If(I <= 8, Mid(UCase(Namee & ""), I, 1), Mid(UCase(Company & ""), I - 8, 1))
                 If Ch >= "A" And Ch <= "Z" Then Mid(Seed, I, 1) = CStr(((Asc(Ch) - Asc("A") + 8) Mod 9) + 1)
                 If Ch = " " Then Mid(Seed, I, 1) = "8"
             Next
