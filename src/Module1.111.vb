@@ -101,7 +101,7 @@ Partial Module Module1
                     Titles = "Distance to First Guide|Pipe Loop"
                     If ActiveTab = "Fxly2" Then ActiveMenuItem = frmPipedata.PipeLoopToolStripMenuItem
                 Case "Ptem" : ActiveMenuItem = frmPipedata.mnuFlangeSafePressure : ActivitySpecLong = "ASME B16.5"
-                    Titles = "Flange Pressure-Temperature Ratings"
+                    Titles = "Pressure-Temperature Ratings"
                 Case "Pwal" : ActiveMenuItem = frmPipedata.mnuWallThicknesCalculator : ActivitySpecLong = "ASME B31.3"
                     Titles = "Wall Thickness Calculator"
                 Case "Psiz" : ActiveMenuItem = frmPipedata.mnuPipeSize
