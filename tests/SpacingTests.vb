@@ -77,4 +77,16 @@ Public Class SpacingTests
         ' (the other layout gives 114.3 + 32 + 40 + 84.15 + 51 = 321.45); 338.9 / 25.4 = 13.34"
         Assert.Equal("13.34""", Shown(28))
     End Sub
+
+    <Fact>
+    Public Sub PickingPipe1Size_KeepsPipe2Size_AfterAFlangeTab()
+        Setup("Imperial", 1)
+        OpenTab("Flan1") ' fills the size rows with the flange table's 41 columns
+        MainWindow.mnuSpacing.PerformClick()
+        MainWindow.Btn1_16.PerformClick() ' pipe 1: the 16th size, NPS 8
+        Assert.True(Messages.Count = 0, String.Join("|", Messages))
+        Assert.Equal("Pipe Spacing for : 8"" x 4""NPS Pipes", MainWindow.Label1.Text)
+        ' 219.1 / 2 + 25 + 114.3 / 2 = 191.7 mm = 7.55"
+        Assert.Equal("7.55""", Shown(24))
+    End Sub
 End Class
