@@ -2315,7 +2315,7 @@ Partial Class frmPipedata
         Me.Btn4.Margin = New System.Windows.Forms.Padding(0, 1, 0, 0)
         Me.Btn4.Name = "Btn4"
         Me.Btn4.Overflow = System.Windows.Forms.ToolStripItemOverflow.Never
-        Me.Btn4.Size = New System.Drawing.Size(1, 33)
+        Me.Btn4.Size = New System.Drawing.Size(80, 33)
         Me.Btn4.Text = "Btn4"
         Me.Btn4.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
         Me.Btn4.ToolTipText = "Size"
