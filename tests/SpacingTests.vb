@@ -79,6 +79,17 @@ Public Class SpacingTests
     End Sub
 
     <Fact>
+    Public Sub Gpas3_ClassWithNoFlangeTable_SaysNotManufactured()
+        Setup("Metric", 1)
+        Module1.ASMEClass2 = "2500#" ' no Flg2500 table
+        Module1.SaveSettings()
+        OpenTab("Gpas3")
+        Assert.True(Messages.Count = 0, String.Join("|", Messages))
+        Assert.Equal("Not manufactured with the selected parameters", MainWindow.Label2.Text)
+        Assert.Equal("Try another size or class", MainWindow.Label3.Text)
+    End Sub
+
+    <Fact>
     Public Sub PickingPipe1Size_KeepsPipe2Size_AfterAFlangeTab()
         Setup("Imperial", 1)
         OpenTab("Flan1") ' fills the size rows with the flange table's 41 columns
