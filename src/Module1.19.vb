@@ -236,10 +236,11 @@ Partial Module Module1
             ' Reducers start at size 7.
             MinMainSize = 7
             If Units = "Imperial" Then
-                Inchsign = """" : WeightFactor = 2.20462 : WeightSign = "lb" : DataBaseName1 = "Reducers_Imperial_" & Sch
-            Else : Inchsign = "" : WeightFactor = 1 : WeightSign = "kg" : DataBaseName1 = "Reducers" & Sch
+                Inchsign = """" : WeightFactor = 2.20462 : WeightSign = "lb" : DataBaseName1 = "Reducers_Imperial_" & Sch : DataBaseName2 = "Pipe_Imperial_" & Sch
+            Else : Inchsign = "" : WeightFactor = 1 : WeightSign = "kg" : DataBaseName1 = "Reducers" & Sch : DataBaseName2 = "Pipe" & Sch
             End If
-            DataFolder1 = "Ftbw" : Sensor1 = 3 : LoadDataBase1()
+            ' Ftbw9_Headers shows the pipe walls of both ends from table 2, so the pipe table is loaded as in Ftbw10.
+            DataFolder1 = "Ftbw" : DataFolder2 = "Pipe" : Sensor1 = 3 : Sensor2 = 4 : LoadDataBase1() : LoadDataBase2()
             If MainSize > LineQtyDbase1 Then MainSize = LineQtyDbase1 : SaveSettings() : Clicker()
             If MainSize < MinMainSize Then MainSize = MinMainSize : SaveSettings() : Clicker()
             frmPipedata.Btn1.ToolTipText = "Size" : frmPipedata.Btn2.ToolTipText = "Small Size"
