@@ -18,6 +18,9 @@ Public MustInherit Class ProgramTest
         CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DataBase"), Path.Combine(WorkFolder, "DataBase"))
         Environment.CurrentDirectory = WorkFolder
         Messages.Clear()
+        ' As at a program start: no main window yet, and its resize handler redraws only once its Load has run.
+        DrateNor.My.MyProject.Forms.frmPipedata = Nothing
+        Module1.StartUp = Nothing
         If Type.GetType("Mono.Runtime") IsNot Nothing Then
             Using software = Registry.CurrentUser.OpenSubKey("Software", True)
                 If software IsNot Nothing Then
@@ -32,7 +35,8 @@ Public MustInherit Class ProgramTest
     Private Shared Sub MessageWatcher_Tick(sender As Object, e As EventArgs) Handles MessageWatcher.Tick
         For Each form In Application.OpenForms.Cast(Of Form)().ToList()
             If form.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(String.Join(" ", form.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & form.Text)
+                Dim text = form.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(If(text Is Nothing, form.Text, CStr(text.GetValue(form))))
                 form.Close()
             End If
         Next
