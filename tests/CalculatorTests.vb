@@ -44,6 +44,23 @@ Public Class CalculatorTests
     End Function
 
     <Fact>
+    Public Sub Composite_AddsFlangeAndFittingLengths()
+        Setup("Metric")
+        Module1.ASMEClass = "150#" : Module1.Face = "RF" : Module1.SmallSize = 15 ' 6" x 4"
+        Module1.SaveSettings()
+        OpenTab("Comp1")
+
+        ' Class 150 WN flange length through hub 88.9 mm (4": 76.2), 90 LR elbow A 229, 45 elbow B 95,
+        ' tee C 143 and 6 x 4 outlet M 130 mm: flange + elbow = 317.9, flange + tee = 231.9,
+        ' two 45s offset = sin 45 * 190 = 134.35, branch outlet + 4" flange = 206.2.
+        Assert.Equal(317.9, Shown(15), 6)
+        Assert.Equal(231.9, Shown(16), 6)
+        Assert.Equal(134.35, Shown(20), 2)
+        Assert.Equal(206.2, Shown(22), 6)
+        Assert.StartsWith("DN150 x 100 150# RF", MainWindow.Label1.Text)
+    End Sub
+
+    <Fact>
     Public Sub RackSpan_IsTheShorterOfStressAndDeflectionSpan()
         Setup("Metric")
         Module1.Sch = "STD" : Module1.FullorEmpty = "Full" : Module1.InsThkIndex = 1 ' no insulation
