@@ -19,6 +19,8 @@ Partial Module Module1
             Dim Titles As String = ""
             Dim T As String
             Dim k As Integer
+            ' A tab's headers sub sets only the labels it uses, so the previous tab's texts go first.
+            ClearHeaderText()
             ActiveMenuItem = Nothing
             ActivitySpecLong = ""
             Select Case Mid(ActiveTab, 1, 4)

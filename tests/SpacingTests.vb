@@ -38,10 +38,12 @@ Public Class SpacingTests
     <Fact>
     Public Sub Gpas1_BarePipes_AreRadiusPlusGapPlusRadiusApart()
         Setup("Metric", 3) ' gap 50 mm
+        OpenTab("Flan1")
         MainWindow.mnuSpacing.PerformClick()
         Assert.True(Messages.Count = 0, String.Join("|", Messages))
         Assert.Equal("Gpas1", Module1.ActiveTab)
         Assert.Equal("Gap = 50", MainWindow.Label2.Text)
+        Assert.Equal("", MainWindow.Label3.Text) ' the flange tab's bolt line is not left behind
         ' 168.3 / 2 + 50 + 114.3 / 2 = 191.3 mm, shown in whole mm
         Assert.Equal("191", Shown(24))
     End Sub
