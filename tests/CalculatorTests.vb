@@ -148,9 +148,10 @@ Public Class CalculatorTests
     <Fact>
     Public Sub WallThickness_FromTypedPressureCorrosionAndMillTolerance()
         Setup("Imperial")
-        Module1.DesTemp = 600
         Module1.SaveSettings()
         OpenTab("Pwal1")
+        MainWindow.Btn4.PerformClick() ' Design Temperature
+        TypeIntoInputForm("600")
         MainWindow.Btn3.PerformClick() ' Design Pressure
         TypeIntoInputForm("2000")
         MainWindow.Btn5.PerformClick() ' Corrosion Allowance
