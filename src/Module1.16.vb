@@ -159,12 +159,12 @@ Partial Module Module1
             TempString = Round(Val(ActiveDba(1, MainSizeAPI, 41)) * WeightFactor, 2)
             frmPipedata.Label3.Text = "Studbolts and Nuts Wt =  " & TempString & " " & WeightSign
             ActiveDba(1, MainSizeAPI, 26) = "23*"
-            ' These cells are appended to, not rebuilt from another column, so each call for the
-            ' same MainSizeAPI adds Inchsign to them again.
-            ActiveDba(1, MainSizeAPI, 30) = ActiveDba(1, MainSizeAPI, 30) & Inchsign
-            ActiveDba(1, MainSizeAPI, 31) = ActiveDba(1, MainSizeAPI, 31) & Inchsign
-            ActiveDba(1, MainSizeAPI, 42) = ActiveDba(1, MainSizeAPI, 42) & Inchsign
-            ActiveDba(1, MainSizeAPI, 43) = ActiveDba(1, MainSizeAPI, 43) & Inchsign
+            ' Columns 44 to 47 are rebuilt from columns 30, 31, 42 and 43 on every call, so repeat
+            ' calls don't stack the inch signs.
+            ActiveDba(1, MainSizeAPI, 44) = ActiveDba(1, MainSizeAPI, 30) & Inchsign
+            ActiveDba(1, MainSizeAPI, 45) = ActiveDba(1, MainSizeAPI, 31) & Inchsign
+            ActiveDba(1, MainSizeAPI, 46) = ActiveDba(1, MainSizeAPI, 42) & Inchsign
+            ActiveDba(1, MainSizeAPI, 47) = ActiveDba(1, MainSizeAPI, 43) & Inchsign
             ActiveDba(1, MainSizeAPI, 35) = ActiveDba(1, MainSizeAPI, 12) & " Holes"
             ActiveDba(1, MainSizeAPI, 36) = ActiveDba(1, MainSizeAPI, 14) & Inchsign & " Dia"
             ActiveDba(1, MainSizeAPI, 37) = ActiveDba(1, MainSizeAPI, 24) & Inchsign & " Max"

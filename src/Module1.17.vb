@@ -18,13 +18,13 @@ Partial Module Module1
             TempString = Math.Round(Val(ActiveDba(1, MainSizeAPI, 41)) * WeightFactor, 2)
             frmPipedata.Label3.Text = "Studbolts and Nuts Wt =  " & TempString & " " & WeightSign
 
-            ' These cells get text added to what is already there, so a second call on the same
-            ' loaded row adds another Inchsign.
+            ' Columns 44 to 47 are rebuilt from columns 30, 31, 42 and 43 on every call, so repeat
+            ' calls don't stack the inch signs.
             ActiveDba(1, MainSizeAPI, 26) = "23*"
-            ActiveDba(1, MainSizeAPI, 30) = ActiveDba(1, MainSizeAPI, 30) & Inchsign
-            ActiveDba(1, MainSizeAPI, 31) = ActiveDba(1, MainSizeAPI, 31) & Inchsign
-            ActiveDba(1, MainSizeAPI, 42) = ActiveDba(1, MainSizeAPI, 42) & Inchsign
-            ActiveDba(1, MainSizeAPI, 43) = ActiveDba(1, MainSizeAPI, 43) & Inchsign
+            ActiveDba(1, MainSizeAPI, 44) = ActiveDba(1, MainSizeAPI, 30) & Inchsign
+            ActiveDba(1, MainSizeAPI, 45) = ActiveDba(1, MainSizeAPI, 31) & Inchsign
+            ActiveDba(1, MainSizeAPI, 46) = ActiveDba(1, MainSizeAPI, 42) & Inchsign
+            ActiveDba(1, MainSizeAPI, 47) = ActiveDba(1, MainSizeAPI, 43) & Inchsign
             ActiveDba(1, MainSizeAPI, 35) = ActiveDba(1, MainSizeAPI, 12) & " Holes"
             ActiveDba(1, MainSizeAPI, 36) = ActiveDba(1, MainSizeAPI, 14) & Inchsign & " Dia"
             ActiveDba(1, MainSizeAPI, 37) = "Client Specify"
@@ -296,10 +296,10 @@ Partial Module Module1
             ActiveDba(1, MainSize, 31) = "PCD"
             ActiveDba(1, MainSize, 34) = "23*"
 
-            ' These cells are appended to in place, so each call on the same loaded row adds
-            ' another " Holes" or " Dia".
-            ActiveDba(1, MainSize, 20) = ActiveDba(1, MainSize, 20) & " Holes"
-            ActiveDba(1, MainSize, 25) = ActiveDba(1, MainSize, 25) & "" & """ Dia"
+            ' Columns 35 and 36 are rebuilt from columns 20 and 25 on every call, as in Orif2 and
+            ' Orif3, so repeat calls don't stack the suffixes.
+            ActiveDba(1, MainSize, 35) = ActiveDba(1, MainSize, 20) & " Holes"
+            ActiveDba(1, MainSize, 36) = ActiveDba(1, MainSize, 25) & "" & """ Dia"
 
             ' FaceIndex moves the column by face type. For example, FaceIndex 1 reads the bolt
             ' weight from column 40, and the stud length from column 23 below.

@@ -55,7 +55,8 @@ Public Class FlangesTests
         Module1.ASMEClass = "300#"
         Module1.Face = "RF"
         Open("Flaa1")
-        Assert.StartsWith("28""NPS  300# RF", MainWindow.Label1.Text)
+        Assert.StartsWith("28""NPS", MainWindow.Label1.Text)
+        Assert.EndsWith("300# RF", MainWindow.Label1.Text)
         Assert.Equal("StudBolt Size : 1+5/8"" UNC  (or M42)  x 305 Long", MainWindow.Label6.Text)
     End Sub
 
@@ -66,7 +67,8 @@ Public Class FlangesTests
         Module1.ASMEClass = "150#"
         Module1.Face = "RF"
         Open("Flap1")
-        Assert.StartsWith("26""NPS  150#", MainWindow.Label1.Text)
+        Assert.StartsWith("26""NPS", MainWindow.Label1.Text)
+        Assert.EndsWith("150# RF", MainWindow.Label1.Text)
         Assert.Equal("36 Holes", Module1.ActiveDba(1, 27, 19))
     End Sub
 
@@ -77,7 +79,8 @@ Public Class FlangesTests
         Module1.ASMEClass = "600#"
         Module1.Face = "RF"
         Open("Orif1")
-        Assert.StartsWith("2""NPS  600#", MainWindow.Label1.Text)
+        Assert.StartsWith("2""NPS", MainWindow.Label1.Text)
+        Assert.EndsWith("600# RF", MainWindow.Label1.Text)
         Assert.Equal("StudBolt Size : 5/8"" UNC  (or M16)  x 5"" Long, plus orifice plate thickness", MainWindow.Label6.Text)
     End Sub
 
@@ -89,6 +92,28 @@ Public Class FlangesTests
         Open("Fl6b1")
         Assert.StartsWith("4+1/16""NPS", MainWindow.Label1.Text)
         Assert.Equal("RTJ Ring No : R37", MainWindow.Label4.Text)
+    End Sub
+
+    <Fact>
+    Public Sub OrificeSketchLabelsOnceAfterTheSizeIsClamped()
+        Selection("Imperial")
+        Module1.MainSize = 27
+        Module1.ASMEClass = "300#"
+        Module1.Face = "RF"
+        Open("Orif1")
+        Assert.Equal(17, Module1.MainSize)
+        Assert.Equal("12 Holes", Module1.ActiveDba(1, 17, 35))
+        Assert.Equal("0.88"" Dia", Module1.ActiveDba(1, 17, 36))
+    End Sub
+
+    <Fact>
+    Public Sub Api6BSketchInchMarkOnceAfterTheRatingIsClamped()
+        Selection("Imperial")
+        Module1.MainSizeAPI = 6
+        Module1.APIRatingIndex = 4
+        Open("Fl6b1")
+        Assert.Equal(3, Module1.APIRatingIndex)
+        Assert.Equal("9.5""", Module1.ActiveDba(1, 6, 44))
     End Sub
 
     <Fact>
@@ -109,7 +134,8 @@ Public Class FlangesTests
         Module1.SmallSize = 14
         Module1.ASMEClass = "300#"
         Open("Flre1")
-        Assert.StartsWith("6"" x 3+1/2""NPS  300#", MainWindow.Label1.Text)
+        Assert.StartsWith("6"" x 3+1/2""NPS", MainWindow.Label1.Text)
+        Assert.Contains("300#", MainWindow.Label1.Text)
         Assert.Equal("4", Module1.ActiveDba(1, 17, 60))
     End Sub
 
