@@ -19,17 +19,18 @@ Partial Module Module1
             ' The bolt and nut weight has no zero check, so a missing value shows as "0".
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 45)) * WeightFactor), 2)
             frmPipedata.Label3.Text = "S/Bolts and Nuts =  " + TempString + " " + WeightSign
+            ActiveDba(1, MainSize, 62) = ActiveDba(1, MainSize, 5)
             If Units = "Imperial" Then
-                ' The inch value is written back into the table cell, so cells 60 and 61 and
-                ' anything reading column 5 afterwards see inches. For example, 22 becomes 22 /
-                ' 25.4 = 0.866, stored as "0.87". A non-numeric cell makes this implicit
-                ' string-to-number conversion throw, which jumps to the Catch.
-                ActiveDba(1, MainSize, 5) = Math.Round(ActiveDba(1, MainSize, 5) / 25.4, 2)
+                ' The inch value goes into column 62, so column 5 keeps millimetres and a second
+                ' call does not divide again. For example, 22 becomes 22 / 25.4 = 0.866, stored as
+                ' "0.87". A non-numeric cell makes this implicit string-to-number conversion
+                ' throw, which jumps to the Catch.
+                ActiveDba(1, MainSize, 62) = Math.Round(ActiveDba(1, MainSize, 62) / 25.4, 2)
             End If
             ' Columns 60 and 61 hold the display text for hole count and hole diameter. They are
-            ' rebuilt on every call from columns 6 and 5.
+            ' rebuilt on every call from columns 6 and 62.
             ActiveDba(1, MainSize, 60) = ActiveDba(1, MainSize, 6) + " Holes"
-            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 5) + Inchsign + " Dia"
+            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 62) + Inchsign + " Dia"
             ' Sets Label6 8 pixels above the status strip so it sits just over it.
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             ' This gives the bolt length divided by DimFactor, rounded to two decimals. For
@@ -66,11 +67,12 @@ Partial Module Module1
             frmPipedata.Label2.Text = "Flange Wt =  " + TempString + " " + WeightSign
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 46)) * WeightFactor), 2)
             frmPipedata.Label3.Text = "S/Bolts and Nuts =  " + TempString + " " + WeightSign
+            ActiveDba(1, MainSize, 62) = ActiveDba(1, MainSize, 5)
             If Units = "Imperial" Then
-                ActiveDba(1, MainSize, 5) = Math.Round(ActiveDba(1, MainSize, 5) / 25.4, 2)
+                ActiveDba(1, MainSize, 62) = Math.Round(ActiveDba(1, MainSize, 62) / 25.4, 2)
             End If
             ActiveDba(1, MainSize, 60) = ActiveDba(1, MainSize, 6) + " Holes"
-            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 5) + Inchsign + " Dia"
+            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 62) + Inchsign + " Dia"
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 41)) / DimFactor) * 100) / 100
             FormatDim()
@@ -98,11 +100,12 @@ Partial Module Module1
             frmPipedata.Label2.Text = "Flange Wt =  " + TempString + " " + WeightSign
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 47)) * WeightFactor), 2)
             frmPipedata.Label3.Text = "S/Bolts and Nuts =  " + TempString + " " + WeightSign
+            ActiveDba(1, MainSize, 62) = ActiveDba(1, MainSize, 5)
             If Units = "Imperial" Then
-                ActiveDba(1, MainSize, 5) = Math.Round(ActiveDba(1, MainSize, 5) / 25.4, 2)
+                ActiveDba(1, MainSize, 62) = Math.Round(ActiveDba(1, MainSize, 62) / 25.4, 2)
             End If
             ActiveDba(1, MainSize, 60) = ActiveDba(1, MainSize, 6) + " Holes"
-            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 5) + Inchsign + " Dia"
+            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 62) + Inchsign + " Dia"
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 42)) / DimFactor) * 100) / 100
             FormatDim()
@@ -129,11 +132,12 @@ Partial Module Module1
             frmPipedata.Label2.Text = "Flange Wt =  " + TempString + " " + WeightSign
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 48)) * WeightFactor), 2)
             frmPipedata.Label3.Text = "S/Bolts and Nuts =  " + TempString + " " + WeightSign
+            ActiveDba(1, MainSize, 62) = ActiveDba(1, MainSize, 5)
             If Units = "Imperial" Then
-                ActiveDba(1, MainSize, 5) = Math.Round(ActiveDba(1, MainSize, 5) / 25.4, 2)
+                ActiveDba(1, MainSize, 62) = Math.Round(ActiveDba(1, MainSize, 62) / 25.4, 2)
             End If
             ActiveDba(1, MainSize, 60) = ActiveDba(1, MainSize, 6) + " Holes"
-            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 5) + Inchsign + " Dia"
+            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 62) + Inchsign + " Dia"
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 43)) / DimFactor) * 100) / 100
             FormatDim()
@@ -160,11 +164,12 @@ Partial Module Module1
             frmPipedata.Label2.Text = "Flange Wt =  " + TempString + " " + WeightSign
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 49)) * WeightFactor), 2)
             frmPipedata.Label3.Text = "S/Bolts and Nuts =  " + TempString + " " + WeightSign
+            ActiveDba(1, MainSize, 62) = ActiveDba(1, MainSize, 5)
             If Units = "Imperial" Then
-                ActiveDba(1, MainSize, 5) = Math.Round(ActiveDba(1, MainSize, 5) / 25.4, 2)
+                ActiveDba(1, MainSize, 62) = Math.Round(ActiveDba(1, MainSize, 62) / 25.4, 2)
             End If
             ActiveDba(1, MainSize, 60) = ActiveDba(1, MainSize, 6) + " Holes"
-            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 5) + Inchsign + " Dia"
+            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 62) + Inchsign + " Dia"
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 44)) / DimFactor) * 100) / 100
             FormatDim()

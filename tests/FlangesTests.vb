@@ -159,6 +159,16 @@ Public Class FlangesTests
     End Sub
 
     <Fact>
+    Public Sub En10921HoleInInchesOnceAfterTheSizeIsClamped()
+        Selection("Imperial")
+        Module1.MainSize = 20
+        Module1.DinClass = "40"
+        Open("Fldi3")
+        Assert.Equal(17, Module1.MainSize)
+        Assert.Equal("1.02"" Dia", Module1.ActiveDba(1, 17, 61))
+    End Sub
+
+    <Fact>
     Public Sub HubClampShowsItsStudbolts()
         Selection("Imperial")
         Module1.MainSize = 17
