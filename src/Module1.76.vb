@@ -204,10 +204,9 @@ Partial Module Module1
     Public Sub Srre1_Headers()
         Try
             frmPipedata.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass
-            ' Only one weight column is read here, so Label3 is cleared.
+            ' Only one weight column is read here, so Label3 is not set by this item.
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 8)) * WeightFactor, 2)
             frmPipedata.Label2.Text = "Weight = " & TempString & " " & WeightSign
-            frmPipedata.Label3.Text = ""
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             frmPipedata.Label6.Text = "averaged dimensions are used."
             frmPipedata.Label5.Top = frmPipedata.Label6.Top - frmPipedata.Label5.Height - 8

@@ -62,6 +62,8 @@ Partial Module Module1
 
             ' Must follow the width choice; for example, 400 gives a label of 527.
             frmPipedata.StatusStrip_Tab_Label.Width = frmPipedata.Combo1.Width + 127
+            ' Mono does not lay a strip out again when an item's width changes.
+            frmPipedata.StatusStrip2.PerformLayout() : frmPipedata.StatusStrip3.PerformLayout()
 
             ' The "_b" images mark the end reached. With a single record, both pairs switch to
             ' "_b".

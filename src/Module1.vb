@@ -315,9 +315,10 @@ Partial Module Module1
     Public Sub Main()
         Try
             ' The edition and version name the settings and messages; the install date is kept
-            ' under the user's own folder, so UserName and that folder come before LoadInsDat1.
+            ' under the user's own folder, so UserName and that folder come before LoadInsDat1. The
+            ' list of refused keys that Check compares is loaded before any licence is checked.
             AppName = "Pipedata-Pro" : VersionNumber = "15.0" : ShortVersionNumber = "15"
-            My.User.InitializeWithWindowsUser() : GetUserName() : CreateAppdataFolder()
+            My.User.InitializeWithWindowsUser() : GetUserName() : CreateAppdataFolder() : GetBadRegs()
             LoadInsDat1()
             LoadInsDat2()
 

@@ -952,14 +952,16 @@ Partial Public Class frmPipedata
     End Sub
 
     ''' <summary>
-    ''' Any open parameters window is closed first. Only tabs Span1 and Span2 open it again, and on
-    ''' other tabs the click just closes it. The text read from the file is shown in the dialog.
+    ''' Any open parameters window is closed first. Only tabs Span1 and Span2 open a new one, and on
+    ''' other tabs the click just closes it. The local frmParameters declared below hides the class
+    ''' name inside its block, so the dialog is a new instance. It shows the text read from the file.
     ''' </summary>
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
 
         frmParameters.Close()
 
         If ActiveTab = "Span1" Then
+            Dim frmParameters As New frmParameters
             frmParameters.Text = "Rack Span Parameters"
             frmParameters.FormBorderStyle = FormBorderStyle.FixedToolWindow
             frmParameters.Size = New Size(300, 180)
@@ -993,6 +995,7 @@ Partial Public Class frmPipedata
         ' Same steps as Span1, using the process-area files.
         If ActiveTab = "Span2" Then
 
+            Dim frmParameters As New frmParameters
             frmParameters.Text = "Process Area Span Parameters"
             frmParameters.FormBorderStyle = FormBorderStyle.FixedToolWindow
             frmParameters.Size = New Size(300, 180)

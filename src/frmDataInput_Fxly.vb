@@ -2,7 +2,7 @@ Public Class frmDataInput_Fxly
 
     ''' <summary>
     ''' Centers the dialog over frmPipedata, then sets the caption and starting text from
-    ''' ActiveData. ActiveData must match one of the four strings below exactly, or the caption and
+    ''' ActiveData. ActiveData must match one of the eight strings below exactly, or the caption and
     ''' text box stay empty.
     ''' </summary>
     Private Sub frmDataInputFxly_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -356,6 +356,8 @@ Public Class frmDataInput_Fxly
             If ActiveData = "DistanceBetweenAnchors" And Units = "Metric" Then MsgBox("Please enter a numerical value between 1000 and 200000 mm")
 
             If ActiveData = "DistanceBetweenAnchors" And Units = "Imperial" Then MsgBox("Please enter a numerical value between 40 and 8000 Inches")
+
+            If ActiveData = "Design Pressure" Or ActiveData = "Corrosion Allowance" Or ActiveData = "Flow Rate" Then MsgBox("Please enter a numerical value")
 
         End Try
 

@@ -253,6 +253,10 @@ Partial Public Class frmPipedata
         Btn1Selected()
     End Sub
 
+    Private Sub Btn1_2_Paint(sender As Object, e As PaintEventArgs) Handles Btn1_2.Paint
+
+    End Sub
+
     Private Sub Btn1_3_Click(sender As Object, e As EventArgs) Handles Btn1_3.Click
         ItemSelected = 3
         Btn1Selected()

@@ -1,19 +1,4 @@
 Public Class frmSearch
-    Inherits System.Windows.Forms.Form
-
-    Friend WithEvents TextBox1 As New System.Windows.Forms.TextBox
-    Friend WithEvents ListBox1 As New System.Windows.Forms.ListBox
-
-    Public Sub New()
-        Me.Text = "Find"
-        Me.FormBorderStyle = FormBorderStyle.FixedToolWindow
-        Me.StartPosition = FormStartPosition.CenterScreen
-        Me.ClientSize = New Size(420, 330)
-        TextBox1.SetBounds(8, 8, 404, 24)
-        ListBox1.SetBounds(8, 40, 404, 282)
-        Me.Controls.Add(TextBox1)
-        Me.Controls.Add(ListBox1)
-    End Sub
 
     Private Sub frmSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LoadSearchFile()

@@ -1,6 +1,6 @@
 ' Stand-in for Microsoft.VisualBasic.PowerPacks.Printing.PrintForm, which is not to be had here.
 ' Only the members the main window uses. It renders the form into a bitmap and prints that image
-' through System.Drawing.Printing, following PrintAction (printer, file or preview).
+' through System.Drawing.Printing to the printer chosen in PrinterSettings.
 Imports System.ComponentModel
 Imports System.Drawing.Printing
 
@@ -15,9 +15,6 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks.Printing
         Public Property PrinterSettings As New PrinterSettings
         Public Property PrintFileName As String
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(container As IContainer)
             container.Add(Me)
         End Sub
@@ -29,10 +26,6 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks.Printing
             Dim document As New PrintDocument
             document.DocumentName = DocumentName
             document.PrinterSettings = PrinterSettings
-            If PrintAction = PrintAction.PrintToFile Then
-                PrinterSettings.PrintToFile = True
-                PrinterSettings.PrintFileName = PrintFileName
-            End If
             ' As Windows does, "Print to file" without a file name asks for one (Mono would crash on it).
             If PrinterSettings.PrintToFile AndAlso String.IsNullOrEmpty(PrinterSettings.PrintFileName) Then
                 Using ask As New SaveFileDialog With {.Title = "Print to file", .FileName = DocumentName & ".ps"}
@@ -48,14 +41,7 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks.Printing
                     Dim scale As Single = Math.Min(1.0F, Math.Min(e.MarginBounds.Width / image.Width, e.MarginBounds.Height / image.Height))
                     e.Graphics.DrawImage(image, e.MarginBounds.Left, e.MarginBounds.Top, image.Width * scale, image.Height * scale)
                 End Sub
-            If PrintAction = PrintAction.PrintToPreview Then
-                Using preview As New PrintPreviewDialog
-                    preview.Document = document
-                    preview.ShowDialog()
-                End Using
-            Else
-                document.Print()
-            End If
+            document.Print()
             image.Dispose()
         End Sub
 

@@ -176,6 +176,18 @@ Public Class CalculatorTests
     End Sub
 
     <Fact>
+    Public Sub WallThickness_LettersForPressure_AskForANumberAndStayOpen()
+        Setup("Imperial")
+        OpenTab("Pwal1")
+        MainWindow.Btn3.PerformClick()
+        TypeIntoInputForm("abc")
+
+        Assert.Contains("Please enter a numerical value", Messages)
+        Assert.True(Forms.frmDataInput_Fxly.Visible)
+        Forms.frmDataInput_Fxly.Close()
+    End Sub
+
+    <Fact>
     Public Sub PipeSize_FromTypedFlowRate()
         Setup("Imperial")
         OpenTab("Psiz1")

@@ -123,10 +123,28 @@ Public Class FrameTests
     End Sub
 
     <Fact>
+    Public Sub SelectorBarFollowsThePickerWidth()
+        Selection()
+        MainWindow.Show()
+        Try
+            OpenTab("Flan1")
+            OpenTab("Gflt1")
+            Assert.Equal(400, MainWindow.Combo1.Width)
+            Assert.True(MainWindow.Btn1.Bounds.Left >= MainWindow.Combo1.Bounds.Right + MainWindow.ToolStripButton3.Width)
+            OpenTab("Flan1")
+            Assert.Equal(220, MainWindow.Combo1.Width)
+            Assert.True(MainWindow.Btn1.Bounds.Left < MainWindow.Combo1.Bounds.Left + 400)
+            Assert.True(MainWindow.Btn1.Bounds.Left >= MainWindow.Combo1.Bounds.Right)
+        Finally
+            MainWindow.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Btn6ItemPicksItsValue()
         Selection()
-        OpenTab("Flan1")
-        MainWindow.Btn6.ToolTipText = "Pipe 2 Insulation Thickness"
+        OpenTab("Gpas4")
+        Assert.Equal("Pipe 2 Insulation Thickness", MainWindow.Btn6.ToolTipText)
         MainWindow.Btn6_4.PerformClick()
         Assert.Equal(4, CInt(Module1.InsThk2Index))
         Assert.Equal("4", CStr(Registry.GetValue(Root & "\Tabs", "InsThk2Index", "")))

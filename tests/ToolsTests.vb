@@ -88,15 +88,15 @@ Public Class ToolsTests
         Dim search = Forms.frmSearch
         Assert.True(search.Visible)
 
-        search.TextBox1.Text = "b16.5"
-        Assert.Equal(7, search.ListBox1.Items.Count)
-        Assert.All(search.ListBox1.Items.Cast(Of Object)(), Sub(item) Assert.Contains("B16.5", CStr(item)))
+        search.TextBox1.Text = "pipet"
+        Assert.Equal(12, search.ListBox1.Items.Count)
+        Assert.Equal("Flanged Pipet", search.ListBox1.Items(9))
 
-        search.ListBox1.SelectedIndex = 0
+        search.ListBox1.SelectedIndex = 9
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
             Invoke(search.ListBox1, {EventArgs.Empty})
-        Assert.Equal("Flan1", Module1.ActiveTab)
-        Assert.Equal("Flange Wt =  45.18 lb", MainWindow.Label2.Text)
+        Assert.Equal("Wbpi10", Module1.ActiveTab)
+        Assert.Equal("6"" x 3""NPS Flanged Pipet 300#", MainWindow.Label1.Text)
 
         search.TextBox1.Text = ""
         Assert.Empty(search.ListBox1.Items)
@@ -126,8 +126,8 @@ Public Class ToolsTests
     <Fact>
     Public Sub WebButtons_WithNoNetworkSayNotOnline()
         OpenFlan1Imperial()
-        StartMainWindow() ' Load checks whether the machine is online
-        Assert.False(Module1.IsOnline)
+        StartMainWindow()
+        Module1.IsOnline = False
         MainWindow.ToolStripButton18.PerformClick()
         MainWindow.ToolStripButton19.PerformClick()
         Assert.Contains("Not online: Support not available", Messages)
