@@ -62,8 +62,6 @@ Partial Module Module1
 
             ' Must follow the width choice; for example, 400 gives a label of 527.
             frmPipedata.StatusStrip_Tab_Label.Width = frmPipedata.Combo1.Width + 127
-            ' Mono does not lay a strip out again when an item's width changes.
-            frmPipedata.StatusStrip2.PerformLayout() : frmPipedata.StatusStrip3.PerformLayout()
 
             ' The "_b" images mark the end reached. With a single record, both pairs switch to
             ' "_b".
@@ -96,7 +94,11 @@ Partial Module Module1
                 frmPipedata.ToolStripButton3.Visible = True
                 frmPipedata.ToolStripButton4.Visible = True
                 frmPipedata.Combo1.Visible = True
+                frmPipedata.StatusStrip_Tab_Label.Visible = True
             End If
+
+            ' Mono does not lay a strip out again when an item's width or visibility changes.
+            frmPipedata.StatusStrip2.PerformLayout() : frmPipedata.StatusStrip3.PerformLayout()
 
         Catch ex As Exception
             ' ActiveSub holds the tab name when ErrorCatch is called.

@@ -131,10 +131,13 @@ Public Class FrameTests
             OpenTab("Gflt1")
             Assert.Equal(400, MainWindow.Combo1.Width)
             Assert.True(MainWindow.Btn1.Bounds.Left >= MainWindow.Combo1.Bounds.Right + MainWindow.ToolStripButton3.Width)
+            Assert.InRange(MainWindow.StatusStrip_Btn1_Label.Bounds.Left, MainWindow.Btn1.Bounds.Left - 3, MainWindow.Btn1.Bounds.Left + 3)
+            OpenTab("Span1") ' a section of one tab hides the picker and its header
             OpenTab("Flan1")
             Assert.Equal(220, MainWindow.Combo1.Width)
             Assert.True(MainWindow.Btn1.Bounds.Left < MainWindow.Combo1.Bounds.Left + 400)
             Assert.True(MainWindow.Btn1.Bounds.Left >= MainWindow.Combo1.Bounds.Right)
+            Assert.InRange(MainWindow.StatusStrip_Btn1_Label.Bounds.Left, MainWindow.Btn1.Bounds.Left - 3, MainWindow.Btn1.Bounds.Left + 3)
         Finally
             MainWindow.Hide()
         End Try
