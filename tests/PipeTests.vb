@@ -64,16 +64,18 @@ Public Class PipeTests
     End Sub
 
     <Fact>
-    Public Sub Wbol10_ClassWithoutTableKeepsTheChosenSize()
-        Start("Metric")
-        Module1.MainSize = 17
+    Public Sub Wbol10_WeldoflangeAt600_ShowsItsWeight()
+        Start("Imperial")
+        Module1.MainSize = 19
+        Module1.SmallSize = 8
         Module1.ASMEClass = "600#"
+        Module1.Sch = "XS"
         Module1.SaveSettings()
         Module1.LoadSettings()
         OpenTab("Wbol10")
         Assert.Empty(Messages)
-        Assert.Equal(17, Module1.MainSize)
-        Assert.StartsWith("6""", MainWindow.Label1.Text)
+        Assert.Equal("10"" x 1""NPS Weldoflange 600# Sch-XS", MainWindow.Label1.Text)
+        Assert.Equal("Weight = 6.61lb", MainWindow.Label2.Text)
     End Sub
 
     <Fact>
