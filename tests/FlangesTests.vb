@@ -38,13 +38,13 @@ Public Class FlangesTests
     End Sub
 
     <Fact>
-    Public Sub ClassWithoutATableShowsNotManufactured()
+    Public Sub SizeNotMadeInTheClassShowsNotManufactured()
         Selection("Imperial")
-        Module1.MainSize = 17
-        Module1.ASMEClass = "600#"
+        Module1.MainSize = 14 ' 3-1/2", not made in 1500#
+        Module1.ASMEClass = "1500#"
         Open("Flan1")
         Assert.Empty(Messages)
-        Assert.Equal(17, Module1.MainSize)
+        Assert.Equal(14, Module1.MainSize)
         Assert.Equal("Not manufactured with the selected parameters", MainWindow.Label2.Text)
     End Sub
 

@@ -81,9 +81,9 @@ Public Class SpacingTests
     End Sub
 
     <Fact>
-    Public Sub Gpas3_ClassWithNoFlangeTable_SaysNotManufactured()
+    Public Sub Gpas3_Pipe2SizeNotMadeInItsClass_SaysNotManufactured()
         Setup("Metric", 1)
-        Module1.ASMEClass2 = "2500#" ' no Flg2500 table
+        Module1.SmallSize = 14 : Module1.ASMEClass2 = "2500#" ' no 3-1/2" 2500# flange
         Module1.SaveSettings()
         OpenTab("Gpas3")
         Assert.True(Messages.Count = 0, String.Join("|", Messages))

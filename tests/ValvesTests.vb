@@ -118,11 +118,11 @@ Public Class ValvesTests
     End Sub
 
     <Fact>
-    Public Sub FlangedValve_ClassWithoutTableShowsNotManufactured()
-        Selection("Metric", 17, "600#", "RF")
+    Public Sub FlangedValve_SizeNotMadeInTheClassShowsNotManufactured()
+        Selection("Metric", 14, "2500#", "RF") ' 3-1/2"
         OpenTab("Vlfl1")
         Assert.Empty(Messages)
-        Assert.Equal(17, Module1.MainSize)
+        Assert.Equal(14, Module1.MainSize)
         Assert.Equal("Not manufactured with the selected parameters", MainWindow.Label2.Text)
     End Sub
 
