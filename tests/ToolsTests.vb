@@ -137,8 +137,10 @@ Public Class ToolsTests
     <Fact>
     Public Sub Print_SendsAPageWithTheWindowToThePrinter()
         OpenFlan1Imperial()
+        MainWindow.Show()
         Dim folder = PdfPrinterFolder()
-        Dim before = If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf"), New String() {})
+        ' The printer names each file by its job, so a file of an earlier run may be written over: new means written now.
+        Dim started = Date.Now.AddSeconds(-1)
         Dim width = MainWindow.Width
 
         PrintDialogWatcher.Enabled = True
@@ -150,11 +152,11 @@ Public Class ToolsTests
 
         Dim printed As String() = {}
         WaitFor(Function()
-                    printed = If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf").Except(before).ToArray(), New String() {})
+                    printed = If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf").Where(Function(pdf) File.GetLastWriteTime(pdf) >= started).ToArray(), New String() {})
                     Return printed.Length > 0
                 End Function, 60)
         Assert.NotEmpty(printed)
-        Assert.All(printed, Sub(pdf) Assert.True(New FileInfo(pdf).Length > 1000, pdf))
+        Assert.All(printed, Sub(pdf) Assert.True(New FileInfo(pdf).Length > 10000, pdf))
         Assert.Equal(width, MainWindow.Width)
         Assert.Empty(Messages)
     End Sub
