@@ -101,6 +101,28 @@ Partial Module Module1
                         & ListUnitsSign Then frmPipedata.Btn2_18.Checked = True
                 If c = 19 And frmPipedata.Btn2_19.Text = PipeReducedSize _
                         & ListUnitsSign Then frmPipedata.Btn2_19.Checked = True
+                If c = 20 And frmPipedata.Btn2_20.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_20.Checked = True
+                If c = 21 And frmPipedata.Btn2_21.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_21.Checked = True
+                If c = 22 And frmPipedata.Btn2_22.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_22.Checked = True
+                If c = 23 And frmPipedata.Btn2_23.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_23.Checked = True
+                If c = 24 And frmPipedata.Btn2_24.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_24.Checked = True
+                If c = 25 And frmPipedata.Btn2_25.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_25.Checked = True
+                If c = 26 And frmPipedata.Btn2_26.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_26.Checked = True
+                If c = 27 And frmPipedata.Btn2_27.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_27.Checked = True
+                If c = 28 And frmPipedata.Btn2_28.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_28.Checked = True
+                If c = 29 And frmPipedata.Btn2_29.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_29.Checked = True
+                If c = 30 And frmPipedata.Btn2_30.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_30.Checked = True
+                If c = 31 And frmPipedata.Btn2_31.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_31.Checked = True
+                If c = 32 And frmPipedata.Btn2_32.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_32.Checked = True
+                If c = 33 And frmPipedata.Btn2_33.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_33.Checked = True
+                If c = 34 And frmPipedata.Btn2_34.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_34.Checked = True
+                If c = 35 And frmPipedata.Btn2_35.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_35.Checked = True
+                If c = 36 And frmPipedata.Btn2_36.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_36.Checked = True
+                If c = 37 And frmPipedata.Btn2_37.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_37.Checked = True
+                If c = 38 And frmPipedata.Btn2_38.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_38.Checked = True
+                If c = 39 And frmPipedata.Btn2_39.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_39.Checked = True
+                If c = 40 And frmPipedata.Btn2_40.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_40.Checked = True
+                If c = 41 And frmPipedata.Btn2_41.Text = PipeReducedSize & ListUnitsSign Then frmPipedata.Btn2_41.Checked = True
                 c = c + 1
             Next
             ' This runs even when no sizes were listed, so Btn2 always shows the current
