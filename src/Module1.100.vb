@@ -283,7 +283,7 @@ Partial Module Module1
                 SaveActiveTab()
             End If
         Catch ex As Exception
-            ActiveSub = ActiveTab
+            ActiveSub = "CheckForNewLocalExe"
             ErrorCatch()
         End Try
     End Sub
