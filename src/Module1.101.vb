@@ -87,7 +87,7 @@ Partial Module Module1
                     something2 = something.Split(",")
                     ColCount = 4
                     For i = 0 To ColCount - 1
-                        DataGetEmailAddr(c, i + 1) = something2(i)
+                        DataGetEmailAddr(c, i + 1) = If(i < something2.Length, something2(i), "")
                     Next
                     c = c + 1
                 Loop
@@ -95,6 +95,7 @@ Partial Module Module1
             QtyGetEmailAddr = c - 1
 
         Catch
+            QtyGetEmailAddr = c - 1
             A = A
 
         End Try
@@ -117,8 +118,8 @@ Partial Module Module1
                     something2 = something.Split(",")
                     ColCount = 9
                     For i = 0 To ColCount - 1
-                        AnyString = something2(i)
-                        DataDownloaders(c, i + 1) = something2(i)
+                        AnyString = If(i < something2.Length, something2(i), "")
+                        DataDownloaders(c, i + 1) = AnyString
                     Next
                     c = c + 1
                 Loop
@@ -126,6 +127,7 @@ Partial Module Module1
             QtyDownloaders = c - 1
 
         Catch
+            QtyDownloaders = c - 1
         End Try
     End Sub
     Sub FindMyRemoteAddr()
