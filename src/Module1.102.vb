@@ -151,7 +151,7 @@ Partial Module Module1
         Inchsign = Chr(34)
         For i = 1 To LineQty
             AnyInt = Data(i, 5)
-            If (Data(i, 5) <> 1 & Data(i, 5) Xor 6 & Data(i, 5) Xor 9 & Data(i, 5)) <> 7 Then
+            If Data(i, 5) <> 1 And Data(i, 5) <> 6 And Data(i, 5) <> 9 And Data(i, 5) <> 7 Then
                 SvgLine(i) = "<line x1=" + Inchsign + Data(i, 1) + Inchsign + " y1=" + Inchsign + Data(i, 2) + Inchsign + " x2=" + Inchsign + Data(i, 3) + Inchsign + " y2=" + Inchsign + Data(i, 4) + Inchsign + " style= " + Inchsign + " stroke: rgb(0, 0,0 );stroke-width: .9;" + Inchsign + "></line>"
             End If
             If Data(i, 5) = 9 Then SvgLine(i) = "<line x1=" + Inchsign + Data(i, 1) + Inchsign + " y1=" + Inchsign + Data(i, 2) + Inchsign + " x2=" + Inchsign + Data(i, 3) + Inchsign + " y2=" + Inchsign + Data(i, 4) + Inchsign + " style= " + Inchsign + " stroke: rgb(0, 0,0 );stroke-width: 2.5;" + Inchsign + "></line>"
@@ -159,26 +159,26 @@ Partial Module Module1
             If Data(i, 5) = 1 Then
                 If Config = 1 Or Config = 2 Then
                     AnyString = Trim(Str(Val(Data(i, 3)) - Val(Data(i, 1))))
-                    SvgLine(i) = "<text x=" + Inchsign + Data(i, 1) + Inchsign + " y=" + Inchsign + Data(i, 2) + Inchsign + " alignment-baseline=" + Inchsign + "middle" + Inchsign + "text-anchor=" + Inchsign + "middle" + Inchsign + " tspan font-weight=" + Inchsign + " bold" + Inchsign + "fill=" + Inchsign + "rgb(0,0,0)" + Inchsign + " Class= " + Inchsign + "heavy" + Inchsign + "> [[" + AnyString + "]]</tspan></text>"
+                    SvgLine(i) = "<text x=" + Inchsign + Data(i, 1) + Inchsign + " y=" + Inchsign + Data(i, 2) + Inchsign + " alignment-baseline=" + Inchsign + "middle" + Inchsign + " text-anchor=" + Inchsign + "middle" + Inchsign + "><tspan font-weight=" + Inchsign + "bold" + Inchsign + " fill=" + Inchsign + "rgb(0,0,0)" + Inchsign + " Class= " + Inchsign + "heavy" + Inchsign + "> [[" + AnyString + "]]</tspan></text>"
                 End If
                 If Config = 3 Or Config = 4 Then
                     AnyString = Trim(Str(Val(Data(i, 3)) - Val(Data(i, 1))))
                     ' Configs 3 and 4 append &#34;, an escaped double quote, after the number.
-                    SvgLine(i) = "<text x=" + Inchsign + Data(i, 1) + Inchsign + " y=" + Inchsign + Data(i, 2) + Inchsign + " alignment-baseline=" + Inchsign + "middle" + Inchsign + "text-anchor=" + Inchsign + "middle" + Inchsign + " tspan font-weight=" + Inchsign + " bold" + Inchsign + "fill=" + Inchsign + "rgb(0,0,0)" + Inchsign + " Class= " + Inchsign + "heavy" + Inchsign + "> [[" + AnyString + "]]&#34;</tspan></text>"
+                    SvgLine(i) = "<text x=" + Inchsign + Data(i, 1) + Inchsign + " y=" + Inchsign + Data(i, 2) + Inchsign + " alignment-baseline=" + Inchsign + "middle" + Inchsign + " text-anchor=" + Inchsign + "middle" + Inchsign + "><tspan font-weight=" + Inchsign + "bold" + Inchsign + " fill=" + Inchsign + "rgb(0,0,0)" + Inchsign + " Class= " + Inchsign + "heavy" + Inchsign + "> [[" + AnyString + "]]&#34;</tspan></text>"
                 End If
             End If
 
             If Data(i, 5) = 6 Then
                 AnyString = Trim(Str(Val(Data(i, 3)) - Val(Data(i, 1))))
                 ' Only the "Flan" folder anchors these labels on the left. All others are centred.
-                If DataFolder1 = "Flan" Then SvgLine(i) = "<text x=" + Inchsign + Data(i, 1) + Inchsign + " y=" + Inchsign + Data(i, 2) + Inchsign + " alignment-baseline=" + Inchsign + "middle" + Inchsign + "text-anchor=" + Inchsign + "left" + Inchsign + " tspan font-weight=" + Inchsign + " bold" + Inchsign + "fill=" + Inchsign + "rgb(0,0,0)" + Inchsign + " Class= " + Inchsign + "heavy" + Inchsign + "> [[" + AnyString + "]]</tspan></text>"
-                If DataFolder1 <> "Flan" Then SvgLine(i) = "<text x=" + Inchsign + Data(i, 1) + Inchsign + " y=" + Inchsign + Data(i, 2) + Inchsign + " alignment-baseline=" + Inchsign + "middle" + Inchsign + "text-anchor=" + Inchsign + "middle" + Inchsign + " tspan font-weight=" + Inchsign + " bold" + Inchsign + "fill=" + Inchsign + "rgb(0,0,0)" + Inchsign + " Class= " + Inchsign + "heavy" + Inchsign + "> [[" + AnyString + "]]</tspan></text>"
+                If DataFolder1 = "Flan" Then SvgLine(i) = "<text x=" + Inchsign + Data(i, 1) + Inchsign + " y=" + Inchsign + Data(i, 2) + Inchsign + " alignment-baseline=" + Inchsign + "middle" + Inchsign + " text-anchor=" + Inchsign + "left" + Inchsign + "><tspan font-weight=" + Inchsign + "bold" + Inchsign + " fill=" + Inchsign + "rgb(0,0,0)" + Inchsign + " Class= " + Inchsign + "heavy" + Inchsign + "> [[" + AnyString + "]]</tspan></text>"
+                If DataFolder1 <> "Flan" Then SvgLine(i) = "<text x=" + Inchsign + Data(i, 1) + Inchsign + " y=" + Inchsign + Data(i, 2) + Inchsign + " alignment-baseline=" + Inchsign + "middle" + Inchsign + " text-anchor=" + Inchsign + "middle" + Inchsign + "><tspan font-weight=" + Inchsign + "bold" + Inchsign + " fill=" + Inchsign + "rgb(0,0,0)" + Inchsign + " Class= " + Inchsign + "heavy" + Inchsign + "> [[" + AnyString + "]]</tspan></text>"
             End If
 
             If Data(i, 5) = 99 Then
                 AnyString = Trim(Str(Val(Data(i, 3)) - Val(Data(i, 1))))
                 ' Type 99 labels carry a "DB2_" prefix inside the brackets.
-                SvgLine(i) = "<text x=" + Inchsign + Data(i, 1) + Inchsign + " y=" + Inchsign + Data(i, 2) + Inchsign + " alignment-baseline=" + Inchsign + "middle" + Inchsign + "text-anchor=" + Inchsign + "middle" + Inchsign + " tspan font-weight=" + Inchsign + " bold" + Inchsign + "fill=" + Inchsign + "rgb(0,0,0)" + Inchsign + " Class= " + Inchsign + "heavy" + Inchsign + "> [[DB2_" + AnyString + "]]</tspan></text>"
+                SvgLine(i) = "<text x=" + Inchsign + Data(i, 1) + Inchsign + " y=" + Inchsign + Data(i, 2) + Inchsign + " alignment-baseline=" + Inchsign + "middle" + Inchsign + " text-anchor=" + Inchsign + "middle" + Inchsign + "><tspan font-weight=" + Inchsign + "bold" + Inchsign + " fill=" + Inchsign + "rgb(0,0,0)" + Inchsign + " Class= " + Inchsign + "heavy" + Inchsign + "> [[DB2_" + AnyString + "]]</tspan></text>"
             End If
         Next
     End Sub
