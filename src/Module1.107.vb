@@ -19,7 +19,9 @@ Partial Module Module1
             Dim frmVg As New Pen(Color.White)
             Dim frmG As Graphics
             frmG = frmPipedata.CreateGraphics
-            b1 = New Bitmap(frmPipedata.Width, frmPipedata.Height, frmPipedata.CreateGraphics)
+            If b1 IsNot Nothing Then b1.Dispose()
+            b1 = New Bitmap(frmPipedata.Width, frmPipedata.Height, frmG)
+            frmG.Dispose()
             ' From here on, all drawing goes to b1 rather than to the form.
             frmG = Graphics.FromImage(b1)
             Dim MyFont As New Font("Verdana", 16, FontStyle.Bold)
@@ -102,7 +104,7 @@ Partial Module Module1
                     Using PenW As New Pen(Color.Red)
                         xxp = X22 - X11
                         ' Unlike code 1, this uses table 2 and the signed X2 - X1.
-                        TempString = ActiveDba(2, MainSizeGrtj1, xxp) + Inchsign
+                        TempString = ActiveDba(2, MainSizeGrtj1, xxp)
                         FormatDim()
                         FractionizeIfNeccessary()
                         TempString = TempString + Inchsign
@@ -276,8 +278,19 @@ Partial Module Module1
                 End If
             Next
             frmVg.Dispose()
+            MyFont.Dispose()
+            MyFont1.Dispose()
+            myBrush.Dispose()
+            myBrush1.Dispose()
+            myFormat.Dispose()
+            myFormat1.Dispose()
+            myFormat_Left.Dispose()
+            PenFluida.Dispose()
+            PenTempth.Dispose()
             frmG.Dispose()
-            frmPipedata.CreateGraphics.DrawImage(b1, 0, 0)
+            Using formG As Graphics = frmPipedata.CreateGraphics
+                formG.DrawImage(b1, 0, 0)
+            End Using
         Catch
             ' ActiveTab is recorded before ErrorCatch runs, so the failing tab can be identified.
             ActiveSub = ActiveTab
