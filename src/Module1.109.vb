@@ -26,7 +26,9 @@ Partial Module Module1
 
             'Create a Bitmap object.
             'This is to stop the drawing flashing!
-            b1 = New System.Drawing.Bitmap(frmPipedata.Width, frmPipedata.Height, frmPipedata.CreateGraphics)
+            If b1 IsNot Nothing Then b1.Dispose()
+            b1 = New System.Drawing.Bitmap(frmPipedata.Width, frmPipedata.Height, g)
+            g.Dispose()
 
             'Create a Graphics object from the Bitmap object.
             g = System.Drawing.Graphics.FromImage(b1)
@@ -121,7 +123,7 @@ Partial Module Module1
                 If colr = 99 Then 'If the colours match, colr = c then write the stored Dbase text
                     Using myPen1 = New System.Drawing.Pen(Color.Red)
                         xxp = X22 - X11
-                        TempString = ActiveDba(2, MainSizeGrtj3, xxp) & Inchsign
+                        TempString = ActiveDba(2, MainSizeGrtj3, xxp)
                         FormatDim()
                         FractionizeIfNeccessary()
                         TempString = TempString & Inchsign
@@ -296,10 +298,21 @@ Partial Module Module1
                 End If
             Next
             p1.Dispose()
+            F0.Dispose()
+            F1.Dispose()
+            Brush1.Dispose()
+            sf.Dispose()
+            sf1.Dispose()
+            sf2.Dispose()
+            PaintBrush.Dispose()
+            myPen.Dispose()
+            myPen2.Dispose()
             g.Dispose()
             'This is to prevent the 'flash' from form load to external picture. 
             'Then it gets displayed all at once on the form.
-            frmPipedata.CreateGraphics.DrawImage(b1, 0, 0)
+            Using gForm As System.Drawing.Graphics = frmPipedata.CreateGraphics()
+                gForm.DrawImage(b1, 0, 0)
+            End Using
         Catch
             ' Any failure skips the copy to the form and hands the active tab to ErrorCatch.
             ActiveSub = ActiveTab
