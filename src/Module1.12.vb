@@ -355,9 +355,14 @@ Partial Module Module1
 
             Sensor1 = 3
             Call LoadDataBase1()
-            ' Only the table's upper bound is applied to MainSize in this routine.
+            ' The table's upper bound is applied to MainSize first, then the minimum.
             If MainSize > LineQtyDbase1 Then
                 MainSize = LineQtyDbase1
+                Call SaveSettings()
+                Call Clicker()
+            End If
+            If MainSize < MinMainSize Then
+                MainSize = MinMainSize
                 Call SaveSettings()
                 Call Clicker()
             End If

@@ -176,6 +176,11 @@ Public Class FlangesTests
         Open("Flhb1")
         Assert.StartsWith("6""NPS", MainWindow.Label1.Text)
         Assert.Equal("4 Studbolts Supplied with Connector", MainWindow.Label6.Text)
+
+        Module1.MainSize = 2 ' a header row: the smallest size, 4, is taken instead
+        Open("Flhb1")
+        Assert.Equal(4, Module1.MainSize)
+        Assert.Equal("Not manufactured with the selected parameters", MainWindow.Label2.Text)
     End Sub
 
     <Fact>
