@@ -231,7 +231,7 @@ Partial Module Module1
 
     Public Sub Ftbw9()
         Try
-            SubTab = "Ftbw7a"
+            SubTab = "Ftbw9a"
             TabbCount = 9 : TabbQty = 11 'Total number of "SubTab"
             ' Reducers start at size 7.
             MinMainSize = 7
