@@ -62,8 +62,7 @@ Partial Module Module1
             ' Val("N/A") is 0, so "N/A" is shown unchanged rather than as a zero weight.
             If TempString = "N/A" Then
             Else
-                TempString = Val(ActiveDba(1, MainSize, SmallSize + 41)) * WeightFactor
-                TempString = System.Math.Round(Val(TempString), 2)
+                TempString = System.Math.Round(Val(ActiveDba(1, MainSize, SmallSize + 41)) * WeightFactor, 2)
             End If
             frmPipedata.Label2.Text = "Weight =  " & TempString & " " & WeightSign
             frmPipedata.Label3.Text = ""

@@ -31,6 +31,21 @@ Public Class FittingsTests
     End Sub
 
     <Fact>
+    Public Sub Ftbw7_WeightKeepsItsDecimalsWhereTheDecimalSeparatorIsAComma()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Start("Metric")
+            Module1.Sch = "XS" : Module1.MainSize = 11 : Module1.SmallSize = 9
+            Module1.SaveSettings()
+            OpenTab("Ftbw7")
+            Assert.Equal("Weight =  1,78 kg", MainWindow.Label2.Text)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Ftsc1_ThreadedElbowWeightInPoundsAtRating6000()
         Start("Imperial")
         Module1.Rating = "6000#"
