@@ -12,7 +12,7 @@ Partial Module Module1
             frmPipedata.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
             ' Math.Round with two places uses banker's rounding. For example, 10 times a factor of
             ' 2.20462 gives 22.0462, which shows as 22.05.
-            TempString = Math.Round(ActiveDba(1, MainSize, 11) * WeightFactor, 2)
+            TempString = Math.Round(Val(ActiveDba(1, MainSize, 11)) * WeightFactor, 2)
 
             frmPipedata.Label2.Text = "Valve Weight = " & TempString & WeightSign
             frmPipedata.Label3.Text = ""
