@@ -19,7 +19,9 @@ Partial Module Module1
 
             ' Create a new bitmap and pass the current formobject
             ' to the Graphics Fromimage method
-            b1 = New Bitmap(frmPipedata.Width, frmPipedata.Height, frmPipedata.CreateGraphics)
+            If b1 IsNot Nothing Then b1.Dispose()
+            b1 = New Bitmap(frmPipedata.Width, frmPipedata.Height, gFx)
+            gFx.Dispose()
             ' From here on, drawing goes into b1 rather than onto the screen, until the final
             ' DrawImage copies it across.
             gFx = Graphics.FromImage(b1)
@@ -74,12 +76,20 @@ Partial Module Module1
             gFx.FillRectangle(SolidBrush2, -200, -200, frmPipedata.Width * 3, frmPipedata.Height * 3)
 
             Warning.Dispose()
+            gFontS.Dispose()
+            gFontL.Dispose()
+            BlueColor.Dispose()
+            SolidBrush2.Dispose()
+            sf.Dispose()
+            sf1.Dispose()
 
             ' Only the drawing surface is released here; b1 stays alive for the copy below.
             gFx.Dispose()
             ' Drawing done through CreateGraphics is not kept by the form, so the next repaint of
             ' this area draws over it.
-            frmPipedata.CreateGraphics.DrawImage(b1, 0, 0)
+            Using formGfx As System.Drawing.Graphics = frmPipedata.CreateGraphics
+                formGfx.DrawImage(b1, 0, 0)
+            End Using
         Catch
             ' ActiveSub is set to the current tab name before ErrorCatch runs.
             ActiveSub = ActiveTab
