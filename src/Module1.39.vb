@@ -125,10 +125,10 @@ Partial Module Module1
                 If ASMEClass2 = "2500#" Then
                     frmPipedata.Btn5_7.Checked = True
                 End If
-                If MainSize - MinMainSize + 1 = 8 Then
+                If frmPipedata.Btn5_8.Text <> "" AndAlso ASMEClass2 = frmPipedata.Btn5_8.Text Then
                     frmPipedata.Btn5_8.Checked = True
                 End If
-                If MainSize - MinMainSize + 1 = 9 Then
+                If frmPipedata.Btn5_9.Text <> "" AndAlso ASMEClass2 = frmPipedata.Btn5_9.Text Then
                     frmPipedata.Btn5_9.Checked = True
                 End If
             End If
