@@ -85,6 +85,7 @@ Partial Module Module1
             frmPipedata.StatusStrip_Btn1_Label.Text = "Size" '07242019
         Catch
             ' Any failure above, such as a row or column outside ActiveDba, ends here.
+            ListUnitsSign = TempListUnitsSign
             ActiveSub = ActiveTab
             ErrorCatch()
         End Try
