@@ -76,6 +76,7 @@ Partial Module Module1
             frmPipedata.StatusStrip_Btn1_Label.Text = "Size"
         Catch
             ' An index outside ActiveDba or an empty cell ends up here.
+            ListUnitsSign = TempListUnitsSign
             ActiveSub = ActiveTab
             ErrorCatch()
         End Try
