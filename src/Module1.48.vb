@@ -82,6 +82,7 @@ Partial Module Module1
 
             frmPipedata.StatusStrip_Btn1_Label.Text = "Size"
         Catch ex As Exception
+            ListUnitsSign = TempListUnitsSign
             ' ActiveSub is set to this method's name before ErrorCatch is called.
             ActiveSub = "DesigBtn1ValuesForRXRingSize"
             ErrorCatch()
