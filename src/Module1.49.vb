@@ -170,6 +170,7 @@ Partial Module Module1
             frmPipedata.StatusStrip_Btn1_Label.Text = "Size"
 
         Catch ex As Exception
+            ListUnitsSign = TempListUnitsSign
             ' This routine's name goes into ActiveSub before ErrorCatch is called.
             ActiveSub = "DesigBtn1ValuesForBXRingSize"
             ErrorCatch()
