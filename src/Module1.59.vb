@@ -117,8 +117,10 @@ Partial Module Module1
 
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             frmPipedata.Label6.Text = "StudBolt Size : " & ActiveDba(1, MainSize, 21) & Chr(34) & " UNC  (or M" & ActiveDba(1, MainSize, 26) & ")  x " & ActiveDba(1, MainSize, 22 + FaceIndex) & Inchsign & " Long"
+            If Face <> "RTJ" Then frmPipedata.Label5.Text = ""
             frmPipedata.Label5.Top = frmPipedata.Label6.Top - frmPipedata.Label5.Height - 8
             If Face = "RTJ" Then frmPipedata.Label5.Text = "RTJ Distance Between Flgs : " & ActiveDba(1, MainSize, 16) & Inchsign
+            If Face <> "RTJ" Then frmPipedata.Label4.Text = ""
             frmPipedata.Label4.Top = frmPipedata.Label5.Top - frmPipedata.Label4.Height - 8
             If Face = "RTJ" Then frmPipedata.Label4.Text = "RTJ Ring No : " & ActiveDba(1, MainSize, 15)
             frmPipedata.Label7.Text = ActivitySpecLong
