@@ -172,9 +172,9 @@ Partial Module Module1
 
             If AppName = "Pipedata" Then
 
-                ' Kill raises an error if the file is absent, which jumps to Catch before the
+                ' Kill runs only when the file is present, so a missing exe does not skip the
                 ' copy. File.Copy also refuses to overwrite, so the old exe must be gone first.
-                Kill("C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Pipedata 1.0.exe")
+                If File.Exists("C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Pipedata 1.0.exe") Then Kill("C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Pipedata 1.0.exe")
 
                 sourceEpic = "C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Pipedata-Pro 12.1.exe"
                 destEpic = "C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Pipedata 1.0.exe"
@@ -189,7 +189,7 @@ Partial Module Module1
 
             End If
             If AppName = "Pipedata-Plus" Then
-                Kill("C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Pipedata-Plus 1.0.exe")
+                If File.Exists("C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Pipedata-Plus 1.0.exe") Then Kill("C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Pipedata-Plus 1.0.exe")
 
                 sourceEpic = "C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Pipedata-Pro 12.1.exe"
                 destEpic = "C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Pipedata-Plus 1.0.exe"
@@ -226,6 +226,7 @@ Partial Module Module1
                     ' Each line gets vbNewLine appended, so the text always ends in CR LF.
                     sFileText = sFileText & objReader.ReadLine() & vbNewLine
                 Loop
+                objReader.Close()
                 frmAbout.TextBox5.Text = sFileText
 
                 ' Trim strips spaces only, so the trailing CR LF survives and Mid drops those last
@@ -285,7 +286,7 @@ Partial Module Module1
                     If Trim(lineVar2(k + 6)) = "6" Then colr = 99
                     If Trim(lineVar2(k + 6)) = "7" Then colr = 9
 
-                    lineMem(lc, 1) = lineVar2(linetype(1)) 'type
+                    lineMem(lc, 1) = linetype(1) 'type
                     ' Rounds to three decimals: "12.34567" gives 12346 / 1000 = 12.346. Math.Round
                     ' rounds halves to even, and Val returns 0 for empty or non-numeric text.
                     lineMem(lc, 2) = Math.Round(Val(lineVar2(k + 10)) * 1000) / 1000
