@@ -5,25 +5,27 @@ Partial Module Module1
     Public Sub DoDrawing()
         Dim i, j As Object
         Dim n As Integer
-        Dim g As Graphics
+        Dim g As Graphics = Nothing
+        Dim l2 As Pen = New Pen(Color.White)
+        Dim fn7 As New Font("Verdana", 16, FontStyle.Bold)
+        Dim fn9 As New Font("Verdana", 28, FontStyle.Bold)
+        Dim b3 As New SolidBrush(Color.FromArgb(6, 33, 52))
+        Dim sf1 As New StringFormat(StringFormatFlags.NoClip)
+        Dim sf2 As New StringFormat(StringFormatFlags.NoClip)
+        Dim sf3 As New StringFormat(StringFormatFlags.NoClip)
+        Dim b4 As New SolidBrush(Color.White)
+        ' A pen width of 0 draws a one-pixel line whatever the scale transform.
+        Dim pn8 As New Pen(Color.FromArgb(255, 255, 0, 0), 0)
+        Dim p2 As New Pen(Color.FromArgb(41, 140, 222), 0)
 
         Try
 
             WhiteBlock()
-            Dim l2 As Pen = New Pen(Color.White)
             g = frmPipedata.CreateGraphics
-            b1 = New Bitmap(frmPipedata.Width, frmPipedata.Height, frmPipedata.CreateGraphics)
+            If b1 IsNot Nothing Then b1.Dispose()
+            b1 = New Bitmap(frmPipedata.Width, frmPipedata.Height, g)
+            g.Dispose()
             g = Graphics.FromImage(b1)
-            Dim fn7 As New Font("Verdana", 16, FontStyle.Bold)
-            Dim fn9 As New Font("Verdana", 28, FontStyle.Bold)
-            Dim b3 As New SolidBrush(Color.FromArgb(6, 33, 52))
-            Dim sf1 As New StringFormat(StringFormatFlags.NoClip)
-            Dim sf2 As New StringFormat(StringFormatFlags.NoClip)
-            Dim sf3 As New StringFormat(StringFormatFlags.NoClip)
-            Dim b4 As New SolidBrush(Color.White)
-            ' A pen width of 0 draws a one-pixel line whatever the scale transform.
-            Dim pn8 As New Pen(Color.FromArgb(255, 255, 0, 0), 0)
-            Dim p2 As New Pen(Color.FromArgb(41, 140, 222), 0)
 
             ' 0.6466 is close to 690/1067, the aspect ratio of the 1067 x 690 reference layout.
             ' Wider forms scale by height and taller forms by width, so the whole sheet always
@@ -339,11 +341,25 @@ Partial Module Module1
             g.Dispose()
             ' The finished bitmap is copied to the form in one step, so partial drawing is not
             ' shown.
-            frmPipedata.CreateGraphics.DrawImage(b1, 0, 0)
+            Using fg As Graphics = frmPipedata.CreateGraphics
+                fg.DrawImage(b1, 0, 0)
+            End Using
         Catch
             ' The active tab name is stored in ActiveSub before ErrorCatch runs.
             ActiveSub = ActiveTab
             ErrorCatch()
+        Finally
+            If g IsNot Nothing Then g.Dispose()
+            l2.Dispose()
+            fn7.Dispose()
+            fn9.Dispose()
+            b3.Dispose()
+            sf1.Dispose()
+            sf2.Dispose()
+            sf3.Dispose()
+            b4.Dispose()
+            pn8.Dispose()
+            p2.Dispose()
         End Try
 
     End Sub
