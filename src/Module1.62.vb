@@ -92,7 +92,7 @@ Partial Module Module1
         ' the loop goes on. An error in LoadSectors is caught there and does not stop this loop.
         On Error Resume Next
         LoadSectors()
-        For x = 1 To SectorQty
+        For x = 1 To SectorQty * 2 Step 2
             ' Only four-character sector names are cleared, so empty entries and other names are
             ' left alone.
             If Len(Sector(x)) = 4 Then
@@ -381,7 +381,7 @@ Partial Module Module1
             frmPipedata.Btn1.ToolTipText = "Size"
             frmPipedata.Btn2.ToolTipText = "ASME Class"
             DesigBtns()
-            ChkType = "U_F_C_Z"
+            ChkType = "U_C_Z"
             If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then ErrorMessageSizeClassFaceType() : Exit Sub
             Blnu4_Headers()
             GotoForm()
