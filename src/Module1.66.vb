@@ -244,9 +244,9 @@ Partial Module Module1
             If WT_Found = "No" Then
                 ' When no wall thickness matches, the middle entry is shown first. WThkQty / 2
                 ' gives a Double, and the index conversion rounds half to even: 5 entries give
-                ' 2.5, so index 2; 7 entries give 3.5, so index 4. When no row has this bore,
-                ' WThkQty is 0 and index 0 is read.
-                PipeWallThk = WThk(WThkQty / 2) ' pick wall thickness in center of array to display first
+                ' 2.5, so index 2; 7 entries give 3.5, so index 4. A single entry gives index 1.
+                ' When no row has this bore, WThkQty is 0 and index 0 is read.
+                If WThkQty = 1 Then PipeWallThk = WThk(1) Else PipeWallThk = WThk(WThkQty / 2) ' pick wall thickness in center of array to display first
             End If
         Catch
             ActiveSub = ActiveTab
@@ -257,10 +257,11 @@ Partial Module Module1
         Try
             Call LoadCoverterList()
             For Row As Integer = 1 To 44
-                ' There is no Exit For, so rows after a match are compared with the value already
-                ' converted.
+                ' The search stops at the first match, so the converted value is not compared
+                ' again.
                 If PipeNominalBore = ConterterValue(Row, 1) Then
                     PipeNominalBore = ConterterValue(Row, 2)
+                    Exit For
                 End If
             Next
         Catch
