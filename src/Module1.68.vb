@@ -60,6 +60,12 @@ Partial Module Module1
                 Clicker()
             End If
 
+            If MainSize < MinMainSize Then
+                MainSize = MinMainSize
+                SaveSettings()
+                Clicker()
+            End If
+
             ' This screen also bounds the branch size, by the row count of the second table.
             If SmallSize > LineQtyDbase2 Then
                 SmallSize = LineQtyDbase2
