@@ -82,7 +82,7 @@ Module Module1
       ' Insert the Size into the ToolStripBarText
       frmPipedata.ToolStripTextBox3.Text = MainSize & " " & SmallSize
       ' Insert the index into the ToolStripBarText
-      frmPipedata.ToolStripTextBox3.Text = TablistIndex
+      frmPipedata.ToolStripTextBox3.Text = frmPipedata.ToolStripTextBox3.Text & " " & TablistIndex
 
       ' run the selected Tab Sub/Module
       PipeNominalBore = PipeNominalBore
@@ -116,9 +116,9 @@ Module Module1
       If ActiveTab = "Srra4" Then Srra4() ' "AOV cV"
 
       ' This caption is set after the subs above have run and before those below. A caption set by
-      ' a sub above, such as the Ptem1 one, is replaced here, while the subs below can still set
+      ' a sub above is replaced here, except the Ptem1 one, while the subs below can still set
       ' their own caption afterwards.
-      frmPipedata.Text = AppName & " " & ShortVersionNumber & " " & ActivityTitle
+      If ActiveTab <> "Ptem1" Then frmPipedata.Text = AppName & " " & ShortVersionNumber & " " & ActivityTitle
 
       If ActiveTab = "Nuts1" Then Nuts1() ' "Sizing Excel"
       If ActiveTab = "Nuts2" Then Nuts2() ' "Pressure Drop Excel"
