@@ -730,9 +730,9 @@ Partial Module Module1
 
             'Allow access only under these conditions
             If ActiveDba(1, MainSize, CInt(Sensor1)) = "" Or ActiveDba(1, MainSize, CInt(Sensor1)) = "N/A" Then
-                ' Unlike Wbpi4 to Wbpi8, this sub reports a missing size through
-                ' ErrorMessageSizeClass.
-                ErrorMessageSizeClass()
+                ' As in Wbpi4 to Wbpi8, this sub reports a missing size through
+                ' ErrorMessageSizeRating.
+                ErrorMessageSizeRating()
                 Exit Sub
             End If
             'Quantity Charts Each Info Item And Quantity On Excel Sheet Under Column Headers
