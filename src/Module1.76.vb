@@ -124,7 +124,7 @@ Partial Module Module1
             frmPipedata.Label2.Text = "Weight = " & TempString & " " & WeightSign
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 10)) * WeightFactor, 2)
             frmPipedata.Label3.Text = "Weight Long Option = " & TempString & " " & WeightSign
-            ActiveDba(1, MainSize, 14) = DN & ActiveDba(1, 12, ListCol) & ListUnitsSign & NPS
+            ActiveDba(1, MainSize, 14) = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             frmPipedata.Label6.Text = "averaged dimensions are used."
             frmPipedata.Label5.Top = frmPipedata.Label6.Top - frmPipedata.Label5.Height - 8
