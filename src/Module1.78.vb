@@ -411,7 +411,7 @@ Partial Module Module1
                 ' stored as 51, and 8 x 25.4 = 203.2 is stored as 203.
                 InsThkForCalc(1) = 0
                 InsThkForCalc(2) = 25
-                InsThkForCalc(3) = 32
+                InsThkForCalc(3) = 38
                 InsThkForCalc(4) = 51
                 InsThkForCalc(5) = 64
                 InsThkForCalc(6) = 76
@@ -496,7 +496,7 @@ Partial Module Module1
 
                 InsThkForCalc(1) = 0
                 InsThkForCalc(2) = 25
-                InsThkForCalc(3) = 32
+                InsThkForCalc(3) = 38
                 InsThkForCalc(4) = 51
                 InsThkForCalc(5) = 64
                 InsThkForCalc(6) = 76

@@ -75,9 +75,9 @@ Public Class SpacingTests
         OpenTab("Gpas4")
         Assert.True(Messages.Count = 0, String.Join("|", Messages))
         Assert.Equal("Gap = 1.5""", MainWindow.Label2.Text)
-        ' insulation 2" and 1.5" count as 51 and 32 mm: 158.75 + 51 + 40 + 57.15 + 32 = 338.9 mm
-        ' (the other layout gives 114.3 + 32 + 40 + 84.15 + 51 = 321.45); 338.9 / 25.4 = 13.34"
-        Assert.Equal("13.34""", Shown(28))
+        ' insulation 2" and 1.5" count as 51 and 38 mm: 158.75 + 51 + 40 + 57.15 + 38 = 344.9 mm
+        ' (the other layout gives 114.3 + 38 + 40 + 84.15 + 51 = 327.45); 344.9 / 25.4 = 13.58"
+        Assert.Equal("13.58""", Shown(28))
     End Sub
 
     <Fact>
