@@ -66,7 +66,7 @@ Partial Module Module1
                 ' unit switch. For example, 2 in gives 51 because 2 × 25.4 = 50.8.
                 InsThkForCalc(1) = 0
                 InsThkForCalc(2) = 25
-                InsThkForCalc(3) = 32
+                InsThkForCalc(3) = 38
                 InsThkForCalc(4) = 51
                 InsThkForCalc(5) = 64
                 InsThkForCalc(6) = 76
