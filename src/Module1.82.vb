@@ -164,7 +164,7 @@ Partial Module Module1
                 ' and 8 in gives 203.2, stored as 203.
                 InsThkForCalc(1) = 0
                 InsThkForCalc(2) = 25
-                InsThkForCalc(3) = 32
+                InsThkForCalc(3) = 38
                 InsThkForCalc(4) = 51
                 InsThkForCalc(5) = 64
                 InsThkForCalc(6) = 76
@@ -376,7 +376,7 @@ Partial Module Module1
 
                 InsThkForCalc(1) = 0
                 InsThkForCalc(2) = 25
-                InsThkForCalc(3) = 32
+                InsThkForCalc(3) = 38
                 InsThkForCalc(4) = 51
                 InsThkForCalc(5) = 64
                 InsThkForCalc(6) = 76
