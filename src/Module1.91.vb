@@ -73,7 +73,7 @@ Partial Module Module1
             'Class
             ValveClassMenuItem(1) = "800#"
             ValveClassMenuItem(2) = "1500#"
-            ValveClassMenuItemQty = 7
+            ValveClassMenuItemQty = 2
             'ASME/ANSI B16.5 Class
             ASMEClassMenuItem(1) = "150#"
             ASMEClassMenuItem(2) = "300#"
