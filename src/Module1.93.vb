@@ -262,6 +262,9 @@ Module Module1
             sc = 1
             For x As Integer = 1 To SearchFileQty
                 A = UCase(SearchString)
+                ' A term with an unclosed [, which is not a valid Like pattern, is searched with
+                ' its [ characters taken literally.
+                If InStrRev(A, "[") > InStrRev(A, "]") Then A = Replace(A, "[", "[[]")
                 ' The term may appear anywhere in column 2, 3, 4 or 5. Column 1 is never searched.
                 If UCase(SearchRef(x, 2)) Like "*" & A & "*" Or
                     UCase(SearchRef(x, 3)) Like "*" & A & "*" Or

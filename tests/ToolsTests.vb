@@ -100,6 +100,9 @@ Public Class ToolsTests
 
         search.TextBox1.Text = ""
         Assert.Empty(search.ListBox1.Items)
+        search.TextBox1.Text = "[pipe" ' an unclosed [ is taken literally
+        Assert.Empty(search.ListBox1.Items)
+        Assert.Equal("Wbpi10", Module1.ActiveTab)
         MainWindow.ToolStripButton15.PerformClick()
         Assert.Empty(Messages)
     End Sub
