@@ -27,6 +27,9 @@ Partial Module Module1
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist8", TabListTab(9))
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist9", TabListTab(10))
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Belmenex\Pipedata-Pro 15.0\TabList", "Tablist10", TabListTab(11))
+            For countB As Integer = 1 To 10
+                TabListTab(countB) = TabListTab(countB + 1)
+            Next
             ' The newest tab now sits in stored slot 10, so the index points there.
             TabListQty = 10
             TablistIndex = 10
