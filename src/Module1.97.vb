@@ -195,9 +195,10 @@ Partial Module Module1
             ' existing file untouched. Every failure is swallowed without notice.
             Dim ByteArray() As Byte = WC.DownloadData(ftpuri)
             ' File.Create overwrites an existing file.
-            Dim OutFile As FileStream = File.Create(downloadpath)
-            OutFile.Write(ByteArray, 0, ByteArray.Length)
-            OutFile.Close()
+            Using OutFile As FileStream = File.Create(downloadpath)
+                OutFile.Write(ByteArray, 0, ByteArray.Length)
+                OutFile.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -241,7 +242,9 @@ Partial Module Module1
                 Dim Result As Object
                 ' OpenSubKey returns Nothing when the key is missing, and GetValue then throws.
                 ' The catch below treats that, and a denied write-access open, as "not found".
-                Result = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Belmenex\Pipedata-Pro 15.0\Gensets\", True).GetValue("Opens")
+                Using Key As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Belmenex\Pipedata-Pro 15.0\Gensets\", True)
+                    Result = Key.GetValue("Opens")
+                End Using
                 If Result Is Nothing Then
                     Found = "No"
                 Else
@@ -277,7 +280,9 @@ Partial Module Module1
             Try
                 Dim Result As Object
                 ' Same rules as LoadOpens: a missing key or value gives 0.
-                Result = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Belmenex\Pipedata-Pro 15.0\Gensets\", True).GetValue("TabClicks")
+                Using Key As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Belmenex\Pipedata-Pro 15.0\Gensets\", True)
+                    Result = Key.GetValue("TabClicks")
+                End Using
                 If Result Is Nothing Then
                     Found = "No"
                 Else
