@@ -449,45 +449,51 @@ Public Class frmConfigs
             If ListUnits = "Millimeters" And ActiveTab = "Piwt1" Then   'If you are on the weignt only page and the units are changing you have to write a sub to convert to units
                 Convert_Metric_to_Inch()
             End If
+            Dim UnitsChanged As Boolean = ListUnits <> "Inches"
             ListUnits = "Inches"
             ' 25.4 millimetres per inch.
             DimFactor = 25.4
             NPS = "NPS"
             DN = ""
-            ' The Fswa tab pipe sizes are reset on every Apply, whatever the previous ListUnits
-            ' was. Here they are set to 2 and 1 in inches.
-            TempTab = ActiveTab
-            ActiveTab = "Fswa1"
-            PipeNominalBore2 = 2
-            PipeReducedSize = 1
-            SaveSettings()
-            ActiveTab = "Fswa2"
-            PipeNominalBore2 = 2
-            PipeReducedSize = 1
-            SaveSettings()
-            ActiveTab = TempTab
-            SaveSettings()
+            ' The Fswa tab pipe sizes are reset when ListUnits changes. Here they are set to 2 and 1
+            ' in inches.
+            If UnitsChanged Then
+                TempTab = ActiveTab
+                ActiveTab = "Fswa1"
+                PipeNominalBore2 = 2
+                PipeReducedSize = 1
+                SaveSettings()
+                ActiveTab = "Fswa2"
+                PipeNominalBore2 = 2
+                PipeReducedSize = 1
+                SaveSettings()
+                ActiveTab = TempTab
+                SaveSettings()
+            End If
         End If
 
         If DN_Millimeters.Checked Then
             If ListUnits = "Inches" And ActiveTab = "Piwt1" Then
                 Convert_Inch_to_Metric()
             End If
+            Dim UnitsChanged As Boolean = ListUnits <> "Millimeters"
             ListUnits = "Millimeters"
             NPS = ""
             DN = "DN"
-            TempTab = ActiveTab
-            ' The millimetre counterparts are 50 and 25.
-            ActiveTab = "Fswa1"
-            PipeNominalBore2 = 50
-            PipeReducedSize = 25
-            SaveSettings()
-            ActiveTab = "Fswa2"
-            PipeNominalBore2 = 50
-            PipeReducedSize = 25
-            SaveSettings()
-            ActiveTab = TempTab
-            SaveSettings()
+            If UnitsChanged Then
+                TempTab = ActiveTab
+                ' The millimetre counterparts are 50 and 25.
+                ActiveTab = "Fswa1"
+                PipeNominalBore2 = 50
+                PipeReducedSize = 25
+                SaveSettings()
+                ActiveTab = "Fswa2"
+                PipeNominalBore2 = 50
+                PipeReducedSize = 25
+                SaveSettings()
+                ActiveTab = TempTab
+                SaveSettings()
+            End If
         End If
 
         ' This saves the active tab again after all the tab switching, with the final unit values.

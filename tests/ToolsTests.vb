@@ -52,6 +52,19 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub Settings_ApplyKeepsTheSwageSizesWhileThePipeSizeUnitsStay()
+        OpenFlan1Imperial()
+        Module1.Sch = "XS" : Module1.PipeNominalBore2 = "3" : Module1.PipeReducedSize = "1+1/2"
+        Module1.SaveSettings()
+        OpenTab("Fswa1")
+        Assert.StartsWith("3""NPS x 1+1/2""NPS", MainWindow.Label1.Text)
+
+        ApplyUnits(metric:=False) ' nothing changed
+        Assert.StartsWith("3""NPS x 1+1/2""NPS", MainWindow.Label1.Text)
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub Settings_MetricIsKeptForTheNextStart()
         OpenFlan1Imperial()
         ApplyUnits(metric:=True)
