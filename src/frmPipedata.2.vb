@@ -13,7 +13,7 @@ Partial Public Class frmPipedata
     ''' just chosen.
     ''' </summary>
     Private Sub Btn3_Click(sender As Object, e As EventArgs)
-        If ActiveTab.StartsWith("Fxly") And Btn4.ShowDropDownArrow = False Then
+        If ActiveTab.StartsWith("Fxly") And Btn3.ShowDropDownArrow = False Then
             If Btn3.ToolTipText = "Ambient Temperature" Then
                 ActiveData = "Ambient Temperature"
                 frmDataInput_Fxly.Close()
