@@ -131,6 +131,8 @@ Partial Public Class frmPipedata
 
             'For first column of read text
             Dim x1w As Integer = 600
+
+            myfont.Dispose()
         End If
 
     End Sub
