@@ -20,7 +20,9 @@ Partial Module Module1
             Dim TransparentBlue1 As Pen = New Pen(Color.White)
             Dim picGraph As Graphics
             picGraph = frmPipedata.CreateGraphics()
-            b1 = New Drawing.Bitmap(frmPipedata.Width, frmPipedata.Height, frmPipedata.CreateGraphics)
+            If b1 IsNot Nothing Then b1.Dispose()
+            b1 = New Drawing.Bitmap(frmPipedata.Width, frmPipedata.Height, picGraph)
+            picGraph.Dispose()
             picGraph = Graphics.FromImage(b1)
             Dim LabelFont As New Font("Verdana", 16, FontStyle.Bold)
             Dim BigLabelFont As New Font("Verdana", 28, FontStyle.Bold)
@@ -239,9 +241,20 @@ Jump15:
                 End If
             Next I
             TransparentBlue1.Dispose() : TransparentBlue1 = Nothing
+            LabelFont.Dispose()
+            BigLabelFont.Dispose()
+            LabelBrush.Dispose()
+            format.Dispose()
+            format2.Dispose()
+            format3.Dispose()
+            whiteBrush.Dispose()
+            GraphLine1.Dispose()
+            GraphLine2.Dispose()
             picGraph.Dispose()
             picGraph = Nothing
-            frmPipedata.CreateGraphics.DrawImage(b1, 0, 0)
+            Using formG As Graphics = frmPipedata.CreateGraphics
+                formG.DrawImage(b1, 0, 0)
+            End Using
 Jump1:
         Catch
             ActiveSub = ActiveTab
