@@ -666,7 +666,7 @@ Partial Public Class frmPipedata
     ''' </summary>
     Private Sub Btn3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn3.Click
 
-        If ActiveTab.StartsWith("Fxly") = True And Btn4.ShowDropDownArrow = False And Btn3.ToolTipText = "Ambient Temperature" Then
+        If ActiveTab.StartsWith("Fxly") = True And Btn3.ShowDropDownArrow = False And Btn3.ToolTipText = "Ambient Temperature" Then
             ActiveData = "Ambient Temperature"
             frmDataInput_Fxly.Close()
             frmDataInput_Fxly.Show()
@@ -984,6 +984,7 @@ Partial Public Class frmPipedata
                 Do While objReader.Peek() <> -1
                     fileContents = fileContents & objReader.ReadLine() & vbNewLine
                 Loop
+                objReader.Close()
             End If
             frmParameters.TextBox1.Text = fileContents
             ' ShowDialog is modal, so the main window waits until the parameters dialog is closed.
@@ -1014,6 +1015,7 @@ Partial Public Class frmPipedata
                 Do While objReader.Peek() <> -1
                     fileContents = fileContents & objReader.ReadLine() & vbNewLine
                 Loop
+                objReader.Close()
             End If
             frmParameters.TextBox1.Text = fileContents
             frmParameters.ShowDialog()
