@@ -382,6 +382,11 @@ Partial Module Module1
                 SaveSettings()
                 Clicker()
             End If
+            If MainSize < MinMainSize Then
+                MainSize = MinMainSize
+                SaveSettings()
+                Clicker()
+            End If
             frmPipedata.Btn1.ToolTipText = "Size"
             frmPipedata.Btn2.ToolTipText = "ASME Class"
             DesigBtns()
@@ -390,7 +395,7 @@ Partial Module Module1
             ASMEClassEnabled(1) = False
             frmPipedata.Btn2_3.Enabled = False
             ASMEClassEnabled(3) = False
-            If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then ErrorMessageSizeRating() : Exit Sub
+            If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then ErrorMessageSizeClass() : Exit Sub
             Flco1_Headers()
             GotoForm()
             Exit Sub
@@ -448,7 +453,7 @@ Partial Module Module1
             ASMEClassEnabled(1) = False
             frmPipedata.Btn2_3.Enabled = False
             ASMEClassEnabled(3) = False
-            If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then ErrorMessageSizeRating() : Exit Sub
+            If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then ErrorMessageSizeClass() : Exit Sub
             Flco2_Headers()
             GotoForm()
             Exit Sub
@@ -487,6 +492,11 @@ Partial Module Module1
                 SaveSettings()
                 Clicker()
             End If
+            If MainSize < MinMainSize Then
+                MainSize = MinMainSize
+                SaveSettings()
+                Clicker()
+            End If
             frmPipedata.Btn1.ToolTipText = "Size"
             frmPipedata.Btn2.ToolTipText = "ASME Class"
             DesigBtns()
@@ -495,7 +505,7 @@ Partial Module Module1
             ASMEClassEnabled(1) = False
             frmPipedata.Btn2_3.Enabled = False
             ASMEClassEnabled(3) = False
-            If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then ErrorMessageSizeRating() : Exit Sub
+            If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then ErrorMessageSizeClass() : Exit Sub
             Flco3_Headers()
             GotoForm()
             Exit Sub
