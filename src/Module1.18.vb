@@ -104,11 +104,10 @@ Partial Module Module1
             frmPipedata.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
             AnyString = ActiveDba(1, MainSize, 27)
             AnyString2 = WeightFactor
-            ' Without Val, a blank or non-numeric cell in column 27 raises an error, so the Catch
-            ' runs and Label2 keeps its old text. The result is rounded to the nearest 5: 123 / 5
-            ' = 24.6, which rounds to 25, giving 125. Math.Round rounds halves to even, so 62.5 /
-            ' 5 = 12.5 rounds to 12, giving 60.
-            TempString = Math.Round((ActiveDba(1, MainSize, 27) * WeightFactor) / 5) * 5
+            ' Val reads a blank or non-numeric cell in column 27 as 0. The result is rounded to
+            ' the nearest 5: 123 / 5 = 24.6, which rounds to 25, giving 125. Math.Round rounds
+            ' halves to even, so 62.5 / 5 = 12.5 rounds to 12, giving 60.
+            TempString = Math.Round((Val(ActiveDba(1, MainSize, 27)) * WeightFactor) / 5) * 5
             FormatDim()
             frmPipedata.Label2.Text = "Flange Wt = " & TempString & " " & WeightSign
             ' Val turns a blank or non-numeric cell into 0, so the bolt weight then shows as 0.
@@ -147,9 +146,8 @@ Partial Module Module1
         ' Sets the beginning of the main labels for listings
         Try
             frmPipedata.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
-            ' Unlike Flaa1_Headers, the flange weight comes from column 29, and it too is
-            ' multiplied without Val.
-            TempString = Math.Round((ActiveDba(1, MainSize, 29) * WeightFactor) / 5) * 5
+            ' Unlike Flaa1_Headers, the flange weight comes from column 29.
+            TempString = Math.Round((Val(ActiveDba(1, MainSize, 29)) * WeightFactor) / 5) * 5
             FormatDim()
             frmPipedata.Label2.Text = "Flange Wt = " & TempString & " " & WeightSign
             ActiveDba(1, MainSize, 42) = ActiveDba(1, MainSize, 20) & " Holes"
@@ -188,7 +186,7 @@ Partial Module Module1
         ' Sets the beginning of the main labels for listings
         Try
             frmPipedata.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
-            TempString = Math.Round((ActiveDba(1, MainSize, 16) * WeightFactor) / 5) * 5
+            TempString = Math.Round((Val(ActiveDba(1, MainSize, 16)) * WeightFactor) / 5) * 5
             FormatDim()
             frmPipedata.Label2.Text = "Flange Wt = " & TempString & " " & WeightSign
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 21)) * WeightFactor) / 5) * 5
