@@ -11,9 +11,8 @@ Partial Module Module1
                 & NPS + " " + Title + " " + ASMEClass + " " + Face
             ' Weight is converted, then rounded to the nearest 5. For example, 12.3 kg x 2.20462 =
             ' 27.1 lb; 27.1 / 5 = 5.42, which rounds to 5, so 25 lb is shown. Math.Round rounds
-            ' halves to even, so 12.5 shows as 10, not 15. A non-numeric cell here raises and goes
-            ' to the Catch.
-            TempString = Math.Round(ActiveDba(1, MainSize, 17) * WeightFactor / 5) * 5
+            ' halves to even, so 12.5 shows as 10, not 15. A non-numeric cell counts as 0.
+            TempString = Math.Round(Val(ActiveDba(1, MainSize, 17)) * WeightFactor / 5) * 5
             FormatDim()
             frmPipedata.Label2.Text = "Flange Wt = " + TempString + " " + WeightSign
             ' Val reads a blank or non-numeric bolt weight as 0, so this line shows 0 where the
