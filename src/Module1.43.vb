@@ -103,6 +103,7 @@ Partial Module Module1
 
         Catch
             ' ErrorCatch takes no arguments, so this routine's name is passed through ActiveSub.
+            ListUnitsSign = TempListUnitsSign
             ActiveSub = "DesigBtn1ValuesForMainSize"
             ErrorCatch()
         End Try
