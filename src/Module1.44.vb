@@ -68,7 +68,7 @@ Partial Module Module1
             frmPipedata.Btn1.Text = ActiveDba(1, MainSizeBS, ListCol) & ListUnitsSign
             ListUnitsSign = TempListUnitsSign
             frmPipedata.StatusStrip_Btn1_Label.Text = "Size"
-        Catch : ActiveSub = ActiveTab : ErrorCatch()
+        Catch : ListUnitsSign = TempListUnitsSign : ActiveSub = ActiveTab : ErrorCatch()
         End Try
     End Sub
 End Module
