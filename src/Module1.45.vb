@@ -73,6 +73,7 @@ Partial Module Module1
             frmPipedata.StatusStrip_Btn1_Label.Text = "Size"
         Catch
             ' ActiveSub takes the tab name before ErrorCatch runs.
+            ListUnitsSign = TempListUnitsSign
             ActiveSub = ActiveTab
             ErrorCatch()
         End Try
