@@ -187,11 +187,12 @@ Partial Module Module1
             End If
 
             ' This puts back the sign saved before the table check, so the blanking above lasts
-            ' only for this call. It runs only when no error was raised.
+            ' only for this call. The Catch puts it back too.
             ListUnitsSign = TempListUnitsSign
 
         Catch
             ' The active table name goes into ActiveSub before ErrorCatch is called.
+            ListUnitsSign = TempListUnitsSign
             ActiveSub = ActiveTab
             ErrorCatch()
         End Try
