@@ -84,12 +84,12 @@ Partial Module Module1
                 frmPipedata.Btn4.Text = ActiveDba(1, SmallSize, ListCol) + ListUnitsSign
             End If
 
-            ' This runs only when no error is raised above. The Catch path does not restore the
-            ' sign.
+            ' The Catch path restores the sign too.
             ListUnitsSign = TempListUnitsSign
 
         Catch
             ' The active tab name is stored in ActiveSub before ErrorCatch is called.
+            ListUnitsSign = TempListUnitsSign
             ActiveSub = ActiveTab
             ErrorCatch()
         End Try
