@@ -309,7 +309,6 @@ Module Module1
             ' Column 22 is divided by DimFactor and rounded to two decimals before it is shown as
             ' the stud length.
             TempString = Round((Val(ActiveDba(1, MainSizeBS, 22)) / DimFactor) * 100) / 100
-            FormatDim()
             ' The UNC size always carries an inch mark. Only the length follows the current unit
             ' sign.
             frmPipedata.Label6.Text = "StudBolt Size" & " : " & ActiveDba(1, MainSizeBS, 10) & Chr(34) & " UNC " & " (or M" & ActiveDba(1, MainSizeBS, 11) & ") " & " x " & TempString & Inchsign & " Long"
