@@ -37,9 +37,6 @@ Partial Module Module1
             ' example, 110 / 25.4 = 4.3307, times 100 is 433.07, rounded to 433, divided by 100
             ' gives 4.33. Math.Round rounds exact halves to the even number.
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 40)) / DimFactor) * 100) / 100
-            ' TempString must already hold the bolt length here, because Label6 uses TempString as
-            ' it stands after this call.
-            FormatDim()
             frmPipedata.Label6.Text = "StudBolt Size : M" + ActiveDba(1, MainSize, 7) + " x " + TempString + Inchsign + " Long"
             frmPipedata.Label5.Text = ""
             frmPipedata.Label4.Text = ""
@@ -75,7 +72,6 @@ Partial Module Module1
             ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 62) + Inchsign + " Dia"
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 41)) / DimFactor) * 100) / 100
-            FormatDim()
             frmPipedata.Label6.Text = "StudBolt Size : M" + ActiveDba(1, MainSize, 7) + " x " + TempString + Inchsign + " Long"
             frmPipedata.Label5.Text = ""
             frmPipedata.Label4.Text = ""
@@ -108,7 +104,6 @@ Partial Module Module1
             ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 62) + Inchsign + " Dia"
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 42)) / DimFactor) * 100) / 100
-            FormatDim()
             frmPipedata.Label6.Text = "StudBolt Size : M" + ActiveDba(1, MainSize, 7) + " x " + TempString + Inchsign + " Long"
             frmPipedata.Label5.Text = ""
             frmPipedata.Label4.Text = ""
@@ -140,7 +135,6 @@ Partial Module Module1
             ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 62) + Inchsign + " Dia"
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 43)) / DimFactor) * 100) / 100
-            FormatDim()
             frmPipedata.Label6.Text = "StudBolt Size : M" + ActiveDba(1, MainSize, 7) + " x " + TempString + Inchsign + " Long"
             frmPipedata.Label5.Text = ""
             frmPipedata.Label4.Text = ""
@@ -172,7 +166,6 @@ Partial Module Module1
             ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 62) + Inchsign + " Dia"
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 44)) / DimFactor) * 100) / 100
-            FormatDim()
             frmPipedata.Label6.Text = "StudBolt Size : M" + ActiveDba(1, MainSize, 7) + " x " + TempString + Inchsign + " Long"
             frmPipedata.Label5.Text = ""
             frmPipedata.Label4.Text = ""
