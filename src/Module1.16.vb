@@ -21,9 +21,6 @@ Partial Module Module1
             ' even: 15.25 with DimFactor 2 gives 7.625, then 762.5, which becomes 762 and shows as
             ' 7.62.
             TempString = Round(Val(ActiveDba(1, MainSize, 15)) / DimFactor * 100) / 100
-            ' Label6 reads TempString only after FormatDim has run, so keep this call between the
-            ' rounding and the label text.
-            FormatDim()
             ' The doubled quote puts one " character into the text after the UNC size.
             frmPipedata.Label6.Text = "StudBolts :  Qty " & ActiveDba(1, MainSize, 13) & " - " & ActiveDba(1, MainSize, 14) & """ UNC " _
              & " (or M" & ActiveDba(1, MainSize, 17) & ") " & " x " & TempString & Inchsign & " Long"
@@ -50,7 +47,6 @@ Partial Module Module1
             frmPipedata.Label5.Text = ""
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             TempString = Round(Val(ActiveDba(1, MainSize, 15)) / DimFactor * 100) / 100
-            FormatDim()
             frmPipedata.Label6.Text = "StudBolts :  Qty " & ActiveDba(1, MainSize, 13) & " - " & ActiveDba(1, MainSize, 14) & """ UNC " _
              & " (or M" & ActiveDba(1, MainSize, 17) & ") " & " x " & TempString & Inchsign & " Long"
             frmPipedata.Label7.Text = "DESTEC"
@@ -73,7 +69,6 @@ Partial Module Module1
             frmPipedata.Label5.Text = ""
             frmPipedata.Label6.Top = frmPipedata.StatusStrip1.Top - frmPipedata.Label6.Height - 8
             TempString = Round(Val(ActiveDba(1, MainSize, 15)) / DimFactor * 100) / 100
-            FormatDim()
             frmPipedata.Label6.Text = "StudBolts :  Qty " & ActiveDba(1, MainSize, 13) & " - " & ActiveDba(1, MainSize, 14) & """ UNC " _
              & " (or M" & ActiveDba(1, MainSize, 17) & ") " & " x " & TempString & Inchsign & " Long"
             frmPipedata.Label7.Text = "DESTEC"
@@ -122,12 +117,8 @@ Partial Module Module1
         Try
             frmPipedata.Label1.Text = DN & ActiveDba(1, MainSizeAPI, ListCol) & ListUnitsSign & NPS & " " & Title & " " & APIRatingMenuItem(APIRatingIndex)
             TempString = Round(Val(ActiveDba(1, MainSizeAPI, 20)) * WeightFactor, 2)
-            ' FormatDim runs on the rounded weight before it is shown, and again at 113 for the
-            ' bolting weight.
-            FormatDim()
             frmPipedata.Label2.Text = "Flange Wt =  " & TempString & " " & WeightSign
             TempString = Round(Val(ActiveDba(1, MainSizeAPI, 22)) * WeightFactor, 2)
-            FormatDim()
             frmPipedata.Label3.Text = "Studbolts and Nuts Wt =  " & TempString & " " & WeightSign
             ActiveDba(1, MainSizeAPI, 48) = ActiveDba(1, MainSizeAPI, 11) & " Holes"
             ActiveDba(1, MainSizeAPI, 49) = ActiveDba(1, MainSizeAPI, 13) & Inchsign & " Dia"
