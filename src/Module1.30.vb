@@ -140,7 +140,7 @@ Partial Module Module1
             ' Half the difference between the table-2 column-3 values of the main and small sizes,
             ' e.g. 10 and 6 give 2. FormatDim runs before the value is stored in column 5, so keep
             ' this order.
-            TempString = (Val(ActiveDba(2, MainSize, 3)) - Val(ActiveDba(2, SmallSize, 3))) / 2
+            TempString = Str((Val(ActiveDba(2, MainSize, 3)) - Val(ActiveDba(2, SmallSize, 3))) / 2)
             Call FormatDim()
             ActiveDba(1, MainSize, 5) = TempString
             frmPipedata.Label3.Text = ""
