@@ -108,7 +108,7 @@ Module Module1
             ' sqrt(2 * h^2) is h times the square root of 2. For main column 3 = 100: h = 50,
             ' giving about 70.71 before small column 3 is added.
             AnyInt = (((AnyInt ^ 2) * 2) ^ 0.5)
-            TempString = (AnyInt + Val(ActiveDba(2, SmallSize, 3)))
+            TempString = Str(AnyInt + Val(ActiveDba(2, SmallSize, 3)))
 
 
             Call FormatDim_Zero_Dec_Places()
@@ -205,7 +205,7 @@ Module Module1
 
             AnyInt = Val(ActiveDba(1, MainSize, 3)) / 2
             AnyInt = (((AnyInt ^ 2) * 2) ^ 0.5)
-            TempString = (AnyInt + Val(ActiveDba(2, SmallSize, 3)))
+            TempString = Str(AnyInt + Val(ActiveDba(2, SmallSize, 3)))
 
 
             Call FormatDim_Zero_Dec_Places()
