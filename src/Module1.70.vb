@@ -52,7 +52,7 @@ Partial Module Module1
             ' This equals half of table 1 column 3 times √2, so a column value of 100 gives about
             ' 70.71.
             AnyInt = (AnyInt ^ 2 * 2) ^ 0.5
-            TempString = AnyInt + Val(ActiveDba(2, SmallSize, 3))
+            TempString = Str(AnyInt + Val(ActiveDba(2, SmallSize, 3)))
             FormatDim_Zero_Dec_Places()
             ActiveDba(1, MainSize, 10) = TempString
             ActiveDba(1, MainSize, 20) = "45*"
