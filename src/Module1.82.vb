@@ -248,7 +248,7 @@ Partial Module Module1
             If Units = "Metric" Then
                 ' Inches to millimetres. For example, 0.125 × 25.4 = 3.175 before FormatDim
                 ' formats it.
-                TempString = Val(CorrosionAllowance) * 25.4
+                TempString = Str(Val(CorrosionAllowance) * 25.4)
                 FormatDim()
             End If
             frmPipedata.Btn5.Text = TempString & Inchsign
@@ -289,8 +289,8 @@ Partial Module Module1
     Sub DesigBtn5ForLength()
         Try
             frmPipedata.Btn5.ShowDropDownArrow = False
-            ' CStr uses the current culture's decimal separator before FormatDim runs.
-            TempString = CStr(Length)
+            ' Str always writes a point as the decimal separator, which FormatDim's Val needs.
+            TempString = Str(Length)
 
             Call FormatDim()
             frmPipedata.Btn5.Text = TempString & Inchsign
@@ -304,7 +304,7 @@ Partial Module Module1
     Sub DesigBtn6ForLength()
         Try
             frmPipedata.Btn6.ShowDropDownArrow = False
-            TempString = CStr(Length)
+            TempString = Str(Length)
 
             FormatDim()
             frmPipedata.Btn6.Text = TempString & Inchsign
