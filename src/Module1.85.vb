@@ -504,15 +504,15 @@ Partial Module Module1
             ' Column 2 of the Gap row at GapIndex holds the gap added between the pipe walls.
             AnyInt = Gap(GapIndex, 2)
             ' The numeric sum is converted to text here, and FormatDim then works from TempString.
-            TempString = Pipe1_Radius + AnyInt + Pipe2_Radius
+            TempString = Str(Pipe1_Radius + AnyInt + Pipe2_Radius)
             FormatDim()
             ' In non-metric units Ans3 takes TempString exactly as FormatDim left it.
             Ans3 = TempString
             If Units = "Metric" Then
                 ' Metric spacing is shown as whole numbers. Math.Round with 0 digits rounds halves
-                ' to even, so 190.5 becomes 190 and 191.5 becomes 192. Only the leading number Val
-                ' can read from TempString is used.
-                Ans3 = Math.Round(Val(TempString), 0)
+                ' to even, so 190.5 becomes 190 and 191.5 becomes 192. CDbl reads TempString in
+                ' the current culture, the one FormatDim wrote it in.
+                Ans3 = Math.Round(CDbl(TempString), 0)
             End If
         Catch
             ActiveSub = ActiveTab
