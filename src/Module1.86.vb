@@ -14,12 +14,12 @@ Partial Module Module1
             Pipe1_Radius = Val(ActiveDba(1, MainSize, 3)) / 2
             Pipe2_Radius = Val(ActiveDba(1, SmallSize, 3)) / 2
             AnyInt = Gap(GapIndex, 2)
-            TempString = Pipe1_Radius + InsThkForCalc(InsThkIndex) + AnyInt + Pipe2_Radius + InsThkForCalc(InsThk2Index)
+            TempString = Str(Pipe1_Radius + InsThkForCalc(InsThkIndex) + AnyInt + Pipe2_Radius + InsThkForCalc(InsThk2Index))
             Call FormatDim()
             Ans3 = TempString
 
             ' Math.Round uses banker's rounding, so 194.5 becomes 194 and 195.5 becomes 196.
-            If Units = "Metric" Then Ans3 = Round(Val(TempString))
+            If Units = "Metric" Then Ans3 = Round(CDbl(TempString))
         Catch ex As Exception
             ActiveSub = ActiveTab
             Call ErrorCatch()
