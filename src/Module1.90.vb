@@ -265,14 +265,14 @@ Partial Module Module1
         ' PsizVelocity and PsizDia are read only after this call.
         PsizCalculate()
 
-        ' The Object product is converted to text when stored in TempString, e.g. 2 * 1.5 stores
-        ' "3". FormatDim runs next, with TempString already set.
-        TempString = PsizVelocity * VelocityConverter
+        ' Str writes the Object product as text with a point as decimal separator, e.g. 2 * 1.5
+        ' gives " 3". FormatDim runs next, with TempString already set.
+        TempString = Str(PsizVelocity * VelocityConverter)
 
         FormatDim()
         frmPipedata.Label2.Text = "Optimum Velocity " & TempString & " " & ViscositySign
 
-        TempString = PsizDia * InvDimFactor
+        TempString = Str(PsizDia * InvDimFactor)
         FormatDim()
 
         ' This reuses slots 10 and 11, the first two pressure label slots of ConfigureAxisText, so
