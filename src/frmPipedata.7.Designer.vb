@@ -1,4 +1,0 @@
-Partial Class frmPipedata
-    Inherits System.Windows.Forms.Form
-
-End Class
