@@ -137,27 +137,27 @@ Partial Module Module1
 
 
         For W As Integer = 1 To SectorQty
-            Dim Destination As String = "C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Database" + "\" + Sector(W)
-            Dim SourceDirectory As String = "C:\Active\raltavan\Pipedata-Pro11" + "\Data\" + Sector(W)
-            ' Files go from the Release Database folder into the Pipedata-Pro11 Data folder,
-            ' whatever the variable names say. The old copies are deleted first because CopyTo
+            Dim CopyFromFolder As String = "C:\Active\raltavan\Apps\Windows Desktop\Pipedata-Pro 15.0.07\bin\Release\Database" + "\" + Sector(W)
+            Dim CopyToFolder As String = "C:\Active\raltavan\Pipedata-Pro11" + "\Data\" + Sector(W)
+            ' Files go from the Release Database folder into the Pipedata-Pro11 Data folder.
+            ' The old copies are deleted first because CopyTo
             ' without overwrite fails on an existing file. On Error Resume Next skips a failed
             ' Kill, for example when nothing matches.
-            Kill(SourceDirectory + "\" + "*.dxf")
+            Kill(CopyToFolder + "\" + "*.dxf")
 
-            Kill(SourceDirectory + "\" + "*.csv")
+            Kill(CopyToFolder + "\" + "*.csv")
 
-            Dim oInfo As DirectoryInfo = New DirectoryInfo(Destination)
+            Dim oInfo As DirectoryInfo = New DirectoryInfo(CopyFromFolder)
 
             For Each oFile As FileInfo In oInfo.GetFiles("*.dxf")
-                oFile.CopyTo(SourceDirectory + "\" + oFile.Name)
+                oFile.CopyTo(CopyToFolder + "\" + oFile.Name)
 
             Next
 
-            Dim oInfo2 As DirectoryInfo = New DirectoryInfo(Destination)
+            Dim oInfo2 As DirectoryInfo = New DirectoryInfo(CopyFromFolder)
 
             For Each oFile2 As FileInfo In oInfo2.GetFiles("*.csv")
-                oFile2.CopyTo(SourceDirectory + "\" + oFile2.Name)
+                oFile2.CopyTo(CopyToFolder + "\" + oFile2.Name)
 
             Next
         Next
