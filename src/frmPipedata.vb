@@ -902,14 +902,14 @@ Partial Public Class frmPipedata
         Call Clicker()
     End Sub
 
-    Private Sub FlangeTab5_Click(sender As Object, e As EventArgs) Handles FlangeTab7.Click
+    Private Sub FlangeTab7_Click(sender As Object, e As EventArgs) Handles FlangeTab7.Click
         ActiveSubSector = "Flre"
         Call LoadActiveSubSector()
         Call SaveActiveTab()
         Call Clicker()
     End Sub
 
-    Private Sub FlangeTab7_Click(sender As Object, e As EventArgs) Handles FlangeTab5.Click
+    Private Sub FlangeTab5_Click(sender As Object, e As EventArgs) Handles FlangeTab5.Click
         ActiveSubSector = "Fl6b"
         Call LoadActiveSubSector()
         Call SaveActiveTab()
