@@ -111,7 +111,7 @@ Partial Public Class frmPipedata
 
     End Sub
 
-    Private Sub frmPipedata_Point(ByVal sender As Object, _
+    Private Sub frmPipedata_Paint(ByVal sender As Object, _
            ByVal e As System.Windows.Forms.PaintEventArgs) Handles _
            Me.Paint
 
