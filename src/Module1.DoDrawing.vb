@@ -75,38 +75,38 @@ Partial Module Module1
                     Using p As New Pen(Color.Red)
                         ' For label records the X span is not geometry. It is the third index into
                         ' ActiveDba, i.e. which value to show.
-                        xxp = (X22 - X11)
+                        LabelColumn = (X22 - X11)
 
 
-                        xxp = Math.Abs(xxp)
+                        LabelColumn = Math.Abs(LabelColumn)
 
 
 
-                        If xxp < 0 Then
+                        If LabelColumn < 0 Then
                             Exit Sub
                         End If
 
 
                         ' This is the default lookup. The tab-specific checks below replace it
                         ' with a different size row.
-                        TempString = ActiveDba(1, MainSize, xxp)
+                        TempString = ActiveDba(1, MainSize, LabelColumn)
 
                         If Mid(ActiveTab, 1, 4) = "Flbs" Then
-                            TempString = ActiveDba(1, MainSizeBS, xxp)
+                            TempString = ActiveDba(1, MainSizeBS, LabelColumn)
                         End If
                         If Mid(ActiveTab, 1, 4) = "Fl6b" Then
-                            TempString = ActiveDba(1, MainSizeAPI, xxp)
+                            TempString = ActiveDba(1, MainSizeAPI, LabelColumn)
                         End If
                         If Mid(ActiveTab, 1, 4) = "Flbx" Then
-                            TempString = ActiveDba(1, MainSizeAPI, xxp)
+                            TempString = ActiveDba(1, MainSizeAPI, LabelColumn)
                         End If
 
                         If ActiveTab = "Nuts1" Then
-                            TempString = ActiveDba(1, ISO_NutSize, xxp)
+                            TempString = ActiveDba(1, ISO_NutSize, LabelColumn)
                         End If
 
                         If ActiveTab = "Nuts2" Then
-                            TempString = ActiveDba(1, UNC_NutSize, xxp)
+                            TempString = ActiveDba(1, UNC_NutSize, LabelColumn)
                         End If
                         ' "SPA" and "N/A" are drawn as they are, with no formatting or inch sign.
                         If TempString <> "SPA" Then
@@ -132,26 +132,26 @@ Partial Module Module1
                 'write Imperial Size '''''''''
                 If colr = 99 Then
                     Using p As New Pen(Color.Red)
-                        xxp = (X22 - X11)
+                        LabelColumn = (X22 - X11)
 
-                        TempString = ActiveDba(2, MainSize, xxp) + Inchsign
+                        TempString = ActiveDba(2, MainSize, LabelColumn) + Inchsign
 
                         If Mid(ActiveTab, 1, 4) = "Flbs" Then
-                            TempString = ActiveDba(1, MainSizeBS, xxp)
+                            TempString = ActiveDba(1, MainSizeBS, LabelColumn)
                         End If
                         If Mid(ActiveTab, 1, 4) = "Fl6b" Then
-                            TempString = ActiveDba(1, MainSizeAPI, xxp)
+                            TempString = ActiveDba(1, MainSizeAPI, LabelColumn)
                         End If
                         If Mid(ActiveTab, 1, 4) = "Flbx" Then
-                            TempString = ActiveDba(1, MainSizeAPI, xxp)
+                            TempString = ActiveDba(1, MainSizeAPI, LabelColumn)
                         End If
 
                         If ActiveTab = "Nuts1" Then
-                            TempString = ActiveDba(1, ISO_NutSize, xxp)
+                            TempString = ActiveDba(1, ISO_NutSize, LabelColumn)
                         End If
 
                         If ActiveTab = "Nuts2" Then
-                            TempString = ActiveDba(1, UNC_NutSize, xxp)
+                            TempString = ActiveDba(1, UNC_NutSize, LabelColumn)
                         End If
 
                         FormatDim()
@@ -167,9 +167,9 @@ Partial Module Module1
                 'write flfn material text
                 If colr = 6 And Mid(ActiveTab, 1, 4) = "Flan" Then
                     Using p As New Pen(Color.Red)
-                        xxp = (X22 - X11)
+                        LabelColumn = (X22 - X11)
 
-                        A = Trim(ActiveDba(1, MainSize, CInt(xxp)))
+                        A = Trim(ActiveDba(1, MainSize, CInt(LabelColumn)))
                         TextLen = Len(A)
                         ' The box width is estimated at 18 units per character. Example: a
                         ' 10-character text gets a 180-wide box.
@@ -183,7 +183,7 @@ Partial Module Module1
                         End If
                         ' Column 100 is drawn in the 28 pt font and aligned right and bottom of
                         ' the point.
-                        If xxp = 100 Then
+                        If LabelColumn = 100 Then
                             g.DrawString(A, fn9, b3, X11, Y11 - 8, sf2)
                         Else
                             g.DrawString(A, fn7, b3, X11, Y11 - 8, sf3)
@@ -195,26 +195,26 @@ Partial Module Module1
                     Using p As New Pen(Color.Red)
 
 
-                        xxp = (X22 - X11)
+                        LabelColumn = (X22 - X11)
 
-                        A = Trim(ActiveDba(1, MainSize, xxp))
+                        A = Trim(ActiveDba(1, MainSize, LabelColumn))
 
                         If Mid(ActiveTab, 1, 4) = "Flbs" Then
-                            A = Trim(ActiveDba(1, MainSizeBS, xxp))
+                            A = Trim(ActiveDba(1, MainSizeBS, LabelColumn))
                         End If
                         If Mid(ActiveTab, 1, 4) = "Fl6b" Then
-                            A = ActiveDba(1, MainSizeAPI, xxp)
+                            A = ActiveDba(1, MainSizeAPI, LabelColumn)
                         End If
                         If Mid(ActiveTab, 1, 4) = "Flbx" Then
-                            A = ActiveDba(1, MainSizeAPI, xxp)
+                            A = ActiveDba(1, MainSizeAPI, LabelColumn)
                         End If
 
                         If ActiveTab = "Nuts1" Then
-                            A = ActiveDba(1, ISO_NutSize, xxp)
+                            A = ActiveDba(1, ISO_NutSize, LabelColumn)
                         End If
 
                         If ActiveTab = "Nuts2" Then
-                            A = ActiveDba(1, UNC_NutSize, xxp)
+                            A = ActiveDba(1, UNC_NutSize, LabelColumn)
                         End If
 
                         TextLen = Len(A)
@@ -241,7 +241,7 @@ Partial Module Module1
                             End If
                         End If
 
-                        If xxp = 100 Then
+                        If LabelColumn = 100 Then
                             g.DrawString(A, fn9, b3, X11, Y11 - 8, sf2)
                         Else
                             g.DrawString(A, fn7, b3, X11, Y11 - 8, sf1)

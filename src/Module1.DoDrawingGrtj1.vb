@@ -78,12 +78,12 @@ Partial Module Module1
                 ' for the current size.
                 If colr = 1 Then
                     Using PenW As New Pen(Color.Red)
-                        xxp = X22 - X11
-                        xxp = Math.Abs(xxp)
-                        If xxp < 0 Then
+                        LabelColumn = X22 - X11
+                        LabelColumn = Math.Abs(LabelColumn)
+                        If LabelColumn < 0 Then
                             Exit Sub
                         End If
-                        TempString = ActiveDba(1, MainSizeGrtj1, xxp)
+                        TempString = ActiveDba(1, MainSizeGrtj1, LabelColumn)
                         ' "SPA" and "N/A" are shown as stored, without formatting or an inch sign.
                         If TempString <> "SPA" AndAlso TempString <> "N/A" Then
                             FormatDim()
@@ -102,9 +102,9 @@ Partial Module Module1
                 End If
                 If colr = 99 Then
                     Using PenW As New Pen(Color.Red)
-                        xxp = X22 - X11
+                        LabelColumn = X22 - X11
                         ' Unlike code 1, this uses table 2 and the signed X2 - X1.
-                        TempString = ActiveDba(2, MainSizeGrtj1, xxp)
+                        TempString = ActiveDba(2, MainSizeGrtj1, LabelColumn)
                         FormatDim()
                         FractionizeIfNeccessary()
                         TempString = TempString + Inchsign
@@ -116,8 +116,8 @@ Partial Module Module1
                 ' On Flan tabs the text starts at X11, and the box allows 18 units per character.
                 If colr = 6 And Mid(ActiveTab, 1, 4) = "Flan" Then
                     Using PenW As New Pen(Color.Red)
-                        xxp = X22 - X11
-                        A = Trim(ActiveDba(1, MainSizeGrtj1, xxp))
+                        LabelColumn = X22 - X11
+                        A = Trim(ActiveDba(1, MainSizeGrtj1, LabelColumn))
                         TextLen = Len(A)
                         TextLen = TextLen * 18
                         frmG.FillRectangle(myBrush1, X11 - 10, Y11 - 10, TextLen, 30)
@@ -129,7 +129,7 @@ Partial Module Module1
                         End If
                         ' A segment length of 100 marks a heading drawn in the 28 pt font, aligned
                         ' right and bottom at X11.
-                        If xxp = 100 Then
+                        If LabelColumn = 100 Then
                             frmG.DrawString(A, MyFont1, myBrush, X11, Y11 - 8, myFormat1)
                         Else
                             frmG.DrawString(A, MyFont, myBrush, X11, Y11 - 8, myFormat_Left)
@@ -138,8 +138,8 @@ Partial Module Module1
                 End If
                 If colr = 6 And Mid(ActiveTab, 1, 4) <> "Flan" Then
                     Using PenW As New Pen(Color.Red)
-                        xxp = X22 - X11
-                        A = Trim(ActiveDba(1, MainSizeGrtj1, xxp))
+                        LabelColumn = X22 - X11
+                        A = Trim(ActiveDba(1, MainSizeGrtj1, LabelColumn))
                         TextLen = Len(A)
                         TextLen = TextLen * 18
                         ' The box is 1.3 times the text width, centred. Example: 5 characters give
@@ -162,7 +162,7 @@ Partial Module Module1
                                 A = Trim(Mid(A, 1, Len(A) - 1) + Chr(176)) + "F"
                             End If
                         End If
-                        If xxp = 100 Then
+                        If LabelColumn = 100 Then
                             frmG.DrawString(A, MyFont1, myBrush, X11, Y11 - 8, myFormat1)
                         Else
                             frmG.DrawString(A, MyFont, myBrush, X11, Y11 - 8, myFormat)

@@ -76,10 +76,10 @@ Partial Module Module1
                     Using p As New Pen(Color.Red)
                         ' For label rows the horizontal span is not a length. It selects the
                         ' ActiveDba column, so a line drawn right to left picks the same column.
-                        xxp = X22 - X11
-                        xxp = Math.Abs(xxp)
-                        If xxp < 0 Then GoTo Jump1
-                        TempString = ActiveDba(1, MainSizeGrtj2, xxp)
+                        LabelColumn = X22 - X11
+                        LabelColumn = Math.Abs(LabelColumn)
+                        If LabelColumn < 0 Then GoTo Jump1
+                        TempString = ActiveDba(1, MainSizeGrtj2, LabelColumn)
                         ' The "SPA" and "N/A" markers are drawn as they stand, with no unit
                         ' conversion and no inch sign.
                         If TempString <> "SPA" AndAlso TempString <> "N/A" Then
@@ -97,8 +97,8 @@ Partial Module Module1
                 End If
                 If colr = 99 Then
                     Using p As New Pen(Color.Red)
-                        xxp = X22 - X11
-                        TempString = ActiveDba(2, MainSizeGrtj2, xxp) & Inchsign
+                        LabelColumn = X22 - X11
+                        TempString = ActiveDba(2, MainSizeGrtj2, LabelColumn) & Inchsign
                         FormatDim() 'format
                         FractionizeIfNeccessary() 'fractionize if Imperial
                         TempString = TempString & Inchsign
@@ -108,8 +108,8 @@ Partial Module Module1
                 End If
                 If colr = 6 And Mid(ActiveTab, 1, 4) = "Flan" Then
                     Using p As New Pen(Color.Red)
-                        xxp = X22 - X11
-                        A = Trim(ActiveDba(1, MainSizeGrtj2, xxp))
+                        LabelColumn = X22 - X11
+                        A = Trim(ActiveDba(1, MainSizeGrtj2, LabelColumn))
                         TextLen = Len(A)
                         ' Allows about 18 drawing units per character for the backing box.
                         TextLen = TextLen * 18
@@ -120,7 +120,7 @@ Partial Module Module1
                         End If
                         ' Column 100 holds a title. It is drawn in the big font, anchored at its
                         ' far corner. The GoTo still leaves the Using block, so p is disposed.
-                        If xxp = 100 Then
+                        If LabelColumn = 100 Then
                             picGraph.DrawString(A, BigLabelFont, LabelBrush, (X11), ((Y11) - 8), format2)
                             GoTo Jump10
                         End If
@@ -130,8 +130,8 @@ Partial Module Module1
 Jump10:
                 If colr = 6 And Mid(ActiveTab, 1, 4) <> "Flan" Then
                     Using p As New Pen(Color.Red)
-                        xxp = X22 - X11
-                        A = Trim(ActiveDba(1, MainSizeGrtj2, xxp))
+                        LabelColumn = X22 - X11
+                        A = Trim(ActiveDba(1, MainSizeGrtj2, LabelColumn))
                         TextLen = Len(A)
                         TextLen = TextLen * 18
                         picGraph.FillRectangle(whiteBrush, X11 - TextLen * 0.65, Y11 - 10, TextLen * 1.3, 30)
@@ -146,7 +146,7 @@ Jump10:
                         If A <> "" AndAlso Mid(A, Len(A), 1) = "F" Then
                             A = Trim(Mid(A, 1, Len(A) - 1) + Chr(176)) & "F"
                         End If
-                        If xxp = 100 Then
+                        If LabelColumn = 100 Then
                             picGraph.DrawString(A, BigLabelFont, LabelBrush, (X11), ((Y11) - 8), format2)
                             GoTo Jump15
                         End If

@@ -97,10 +97,10 @@ Partial Module Module1
                         ' The length of the stored line along X picks the column of ActiveDba to
                         ' show. The geometry row doubles as a table index, so moving an end point
                         ' changes which value is drawn.
-                        xxp = X22 - X11
-                        xxp = Math.Abs(xxp)
-                        If xxp < 0 Then Exit Sub
-                        TempString = ActiveDba(1, MainSizeGrtj3, xxp)
+                        LabelColumn = X22 - X11
+                        LabelColumn = Math.Abs(LabelColumn)
+                        If LabelColumn < 0 Then Exit Sub
+                        TempString = ActiveDba(1, MainSizeGrtj3, LabelColumn)
                         ' SPA and N/A are drawn as they stand, with no formatting, unit conversion
                         ' or inch sign.
                         If (TempString = "SPA" Or TempString = "N/A") Then 'Not SPA or N/A
@@ -122,8 +122,8 @@ Partial Module Module1
                 End If
                 If colr = 99 Then 'If the colours match, colr = c then write the stored Dbase text
                     Using myPen1 = New System.Drawing.Pen(Color.Red)
-                        xxp = X22 - X11
-                        TempString = ActiveDba(2, MainSizeGrtj3, xxp)
+                        LabelColumn = X22 - X11
+                        TempString = ActiveDba(2, MainSizeGrtj3, LabelColumn)
                         FormatDim()
                         FractionizeIfNeccessary()
                         TempString = TempString & Inchsign
@@ -134,8 +134,8 @@ Partial Module Module1
                 If colr = 6 And (Mid(ActiveTab, 1, 4) = "Flan") Then
 
                     Using myPen1 = New System.Drawing.Pen(Color.Red)
-                        xxp = X22 - X11
-                        A = Trim(ActiveDba(1, MainSizeGrtj3, xxp))
+                        LabelColumn = X22 - X11
+                        A = Trim(ActiveDba(1, MainSizeGrtj3, LabelColumn))
                         TextLen = Len(A)
                         ' Each character is allowed 18 drawing units at the F0 size, so a
                         ' 5-character label gets a 90-unit-wide backing box.
@@ -149,7 +149,7 @@ Partial Module Module1
                         End If
                         ' A column index of 100 marks the large heading text. It is drawn with F1
                         ' and far/far alignment, so X11, Y11 - 8 is its bottom-right corner.
-                        If xxp = 100 Then
+                        If LabelColumn = 100 Then
                             g.DrawString(A, F1, Brush1, X11, Y11 - 8, sf1)
                         Else
                             ' On flange pages the labels are left-aligned from X11, which matches
@@ -162,8 +162,8 @@ Partial Module Module1
                 If colr = 6 And (Mid(ActiveTab, 1, 4) <> "Flan") Then
 
                     Using myPen1 = New System.Drawing.Pen(Color.Red)
-                        xxp = X22 - X11
-                        A = Trim(ActiveDba(1, MainSizeGrtj3, xxp))
+                        LabelColumn = X22 - X11
+                        A = Trim(ActiveDba(1, MainSizeGrtj3, LabelColumn))
                         TextLen = Len(A)
                         TextLen = TextLen * 18
                         ' The box runs from X11 - 0.65 * TextLen and is 1.3 * TextLen wide, so it
@@ -186,7 +186,7 @@ Partial Module Module1
                                 A = Trim(Mid(A, 1, Len(A) - 1) & Chr(176)) & "F"
                             End If
                         End If
-                        If xxp = 100 Then
+                        If LabelColumn = 100 Then
                             g.DrawString(A, F1, Brush1, X11, Y11 - 8, sf1)
                         Else
                             g.DrawString(A, F0, Brush1, X11, Y11 - 8, sf)

@@ -575,7 +575,7 @@ Partial Module Module1
     Public GoldenRatio As Object
     Public b1 As Bitmap
     Public g1 As Graphics
-    Public xxp As Object
+    Public LabelColumn As Object
     Public X11 As Single
     Public Y11 As Single
     Public X22 As Single
