@@ -255,46 +255,46 @@ Partial Module Module1
 
             lc = 1
 
-            ' Each entity is read at fixed offsets from k, up to k + 18, so lineVar2 needs at
+            ' Each entity is read at fixed offsets from k, up to k + 18, so DxfLines needs at
             ' least sc + 18 elements.
             For k As Object = 1 To sc
 
                 ' lines 
-                If Trim(lineVar2(k)) = "AcDbEntity" AndAlso (Trim(lineVar2(k)) = "AcDbEntity" And Trim(lineVar2(k + 8)) = "AcDbLine") Then
+                If Trim(DxfLines(k)) = "AcDbEntity" AndAlso (Trim(DxfLines(k)) = "AcDbEntity" And Trim(DxfLines(k + 8)) = "AcDbLine") Then
 
-                    If lineVar2(k + 4) = "Continuous" Then
+                    If DxfLines(k + 4) = "Continuous" Then
                         linetype(1) = 0
                     End If
-                    If lineVar2(k + 4) = "ACAD_ISO04W100" Then
+                    If DxfLines(k + 4) = "ACAD_ISO04W100" Then
                         linetype(1) = 3
                     End If
 
-                    If lineVar2(k + 4) = "DASHED" Then
+                    If DxfLines(k + 4) = "DASHED" Then
                         linetype(1) = 2
                     End If
 
                     ' Codes not listed keep colr from the previous entity.
-                    If Trim(lineVar2(k + 6)) = "131" Then colr = 3
-                    If Trim(lineVar2(k + 6)) = "30" Then colr = 30
-                    If Trim(lineVar2(k + 6)) = "10" Then colr = 12
+                    If Trim(DxfLines(k + 6)) = "131" Then colr = 3
+                    If Trim(DxfLines(k + 6)) = "30" Then colr = 30
+                    If Trim(DxfLines(k + 6)) = "10" Then colr = 12
 
-                    If Trim(lineVar2(k + 6)) = "1" Then colr = 4
-                    If Trim(lineVar2(k + 6)) = "2" Then colr = 6
-                    If Trim(lineVar2(k + 6)) = "3" Then colr = 0
-                    If Trim(lineVar2(k + 6)) = "4" Then colr = 7
-                    If Trim(lineVar2(k + 6)) = "5" Then colr = 1
-                    If Trim(lineVar2(k + 6)) = "6" Then colr = 99
-                    If Trim(lineVar2(k + 6)) = "7" Then colr = 9
+                    If Trim(DxfLines(k + 6)) = "1" Then colr = 4
+                    If Trim(DxfLines(k + 6)) = "2" Then colr = 6
+                    If Trim(DxfLines(k + 6)) = "3" Then colr = 0
+                    If Trim(DxfLines(k + 6)) = "4" Then colr = 7
+                    If Trim(DxfLines(k + 6)) = "5" Then colr = 1
+                    If Trim(DxfLines(k + 6)) = "6" Then colr = 99
+                    If Trim(DxfLines(k + 6)) = "7" Then colr = 9
 
                     lineMem(lc, 1) = linetype(1) 'type
                     ' Rounds to three decimals: "12.34567" gives 12346 / 1000 = 12.346. Math.Round
                     ' rounds halves to even, and Val returns 0 for empty or non-numeric text.
-                    lineMem(lc, 2) = Math.Round(Val(lineVar2(k + 10)) * 1000) / 1000
-                    lineMem(lc, 3) = Math.Round(Val(lineVar2(k + 12)) * 1000) / 1000
-                    lineMem(lc, 4) = Math.Round(Val(lineVar2(k + 16)) * 1000) / 1000
-                    lineMem(lc, 5) = Math.Round(Val(lineVar2(k + 18)) * 1000) / 1000
+                    lineMem(lc, 2) = Math.Round(Val(DxfLines(k + 10)) * 1000) / 1000
+                    lineMem(lc, 3) = Math.Round(Val(DxfLines(k + 12)) * 1000) / 1000
+                    lineMem(lc, 4) = Math.Round(Val(DxfLines(k + 16)) * 1000) / 1000
+                    lineMem(lc, 5) = Math.Round(Val(DxfLines(k + 18)) * 1000) / 1000
                     lineMem(lc, 6) = colr
-                    lineMem(lc, 7) = Val(lineVar2(k + 2))
+                    lineMem(lc, 7) = Val(DxfLines(k + 2))
 
                     ' After the loop, lc - 1 rows hold lines, starting at row 1.
                     lc = lc + 1

@@ -235,10 +235,10 @@ Partial Module Module1
             xx = 1
             sc = 1
 
-            ' lineVar2 must have at least 20001 slots; entries left over from a longer earlier
+            ' DxfLines must have at least 20001 slots; entries left over from a longer earlier
             ' file are blanked here.
             For ZZ = 1 To 20000 'try up to 20000 lines
-                lineVar2(ZZ) = ""
+                DxfLines(ZZ) = ""
             Next
 
             Dim FileReader As System.IO.StreamReader
@@ -252,7 +252,7 @@ Partial Module Module1
                     A = FileReader.ReadLine
                     If A = "AcDbEntity" Then c = xx
                     If xx > 26 And xx > c - 1 And xx - c < 25 Then
-                        lineVar2(sc) = A
+                        DxfLines(sc) = A
                         sc = sc + 1
                     End If
                     xx = xx + 1

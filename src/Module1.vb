@@ -818,7 +818,7 @@ Partial Module Module1
     ''' <summary>
     ''' This array holds 200,001 elements and is allocated with the module.
     ''' </summary>
-    Public lineVar2(200000) As String
+    Public DxfLines(200000) As String
 
     ''' <summary>
     ''' Bounds are inclusive, so this is 6 × 1001 × 1001 = 6,012,006 string references. They are
