@@ -31,8 +31,8 @@ Partial Module Module1
             Dim myFormat1 As New StringFormat(StringFormatFlags.NoClip)
             Dim myFormat_Left As New StringFormat(StringFormatFlags.NoClip)
             Dim myBrush1 As SolidBrush = New SolidBrush(Color.White)
-            Dim PenFluida As Pen = New Pen(Color.FromArgb(255, 255, 0, 0), 0)
-            Dim PenTempth As Pen = New Pen(Color.FromArgb(41, 140, 222), 0)
+            Dim OperatingPointPen As Pen = New Pen(Color.FromArgb(255, 255, 0, 0), 0)
+            Dim RatingCurvePen As Pen = New Pen(Color.FromArgb(41, 140, 222), 0)
             ' 0.6466 is about 690 / 1067, the aspect ratio of the reference layout.
             GoldenRatio = 0.6466
             frmG.RotateTransform(0)
@@ -216,14 +216,14 @@ Partial Module Module1
                         If Toggle = 1 Then
                             If GraphDesPress(i) <> 1 Then
                                 If i > 3 Then
-                                    frmG.DrawLine(PenTempth, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
+                                    frmG.DrawLine(RatingCurvePen, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
                                 End If
 
                                 Toggle = 0
                             End If
                         Else
                             If GraphDesPress(i) <> 1 Then
-                                frmG.DrawLine(PenTempth, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
+                                frmG.DrawLine(RatingCurvePen, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
                                 Toggle = 1
                             End If
 
@@ -238,14 +238,14 @@ Partial Module Module1
                         Ypos_1 = Y_Datum - PressMet * Yshift
                         Ypos_2 = Y_Datum - PressMet * Yshift
 
-                        frmG.DrawLine(PenFluida, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
+                        frmG.DrawLine(OperatingPointPen, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
                     Else
                         Xpos_1 = X_Datum
                         Xpos_2 = X_Datum + TempImp * Xshift
                         Ypos_1 = Y_Datum - PressImp * Yshift
                         Ypos_2 = Y_Datum - PressImp * Yshift
 
-                        frmG.DrawLine(PenFluida, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
+                        frmG.DrawLine(OperatingPointPen, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
 
                     End If
 
@@ -256,7 +256,7 @@ Partial Module Module1
                         Ypos_2 = Y_Datum - PressMet * Yshift
 
 
-                        frmG.DrawLine(PenFluida, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
+                        frmG.DrawLine(OperatingPointPen, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
                     Else
 
                         Xpos_1 = X_Datum + TempImp * Xshift
@@ -265,7 +265,7 @@ Partial Module Module1
                         Ypos_2 = Y_Datum - PressImp * Yshift
 
 
-                        frmG.DrawLine(PenFluida, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
+                        frmG.DrawLine(OperatingPointPen, Xpos_1, Ypos_1, Xpos_2, Ypos_2)
                     End If
 
 
@@ -285,8 +285,8 @@ Partial Module Module1
             myFormat.Dispose()
             myFormat1.Dispose()
             myFormat_Left.Dispose()
-            PenFluida.Dispose()
-            PenTempth.Dispose()
+            OperatingPointPen.Dispose()
+            RatingCurvePen.Dispose()
             frmG.Dispose()
             Using formG As Graphics = frmPipedata.CreateGraphics
                 formG.DrawImage(b1, 0, 0)
