@@ -18,7 +18,7 @@ Module Module1
             If Units = "Imperial" Then
                 ' Chr(34) is the double quote used as the inch mark, and metric sizes get no
                 ' suffix.
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
                 WeightFactor = 2.20462 'Convert Kg to Lbs
                 WeightSign = "lb"
                 ' Mid drops the last character of ASMEClass, so a class of n characters gives its
@@ -193,7 +193,7 @@ Module Module1
             MinMainSize = 6
 
             If Units = "Imperial" Then
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
                 WeightFactor = 2.20462 'Convert Kg to Lbs
                 WeightSign = "lb"
                 ' ValveClass is trimmed the same way: its last character is dropped, and an empty
@@ -243,7 +243,7 @@ Module Module1
             MinMainSize = 6
 
             If Units = "Imperial" Then
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
                 WeightFactor = 2.20462 'Convert Kg to Lbs
                 WeightSign = "lb"
                 DataBaseName1 = "Vlsc2_Imperial_" & Mid(ValveClass, 1, Len(ValveClass) - 1)
@@ -288,7 +288,7 @@ Module Module1
             MinMainSize = 6
 
             If Units = "Imperial" Then
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
                 WeightFactor = 2.20462 'Convert Kg to Lbs
                 WeightSign = "lb"
                 DataBaseName1 = "Vlsc3_Imperial_" & Mid(ValveClass, 1, Len(ValveClass) - 1)
@@ -333,7 +333,7 @@ Module Module1
             MinMainSize = 6
 
             If Units = "Imperial" Then
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
                 WeightFactor = 2.20462 'Convert Kg to Lbs
                 WeightSign = "lb"
                 DataBaseName1 = "Vlsc4_Imperial_" & Mid(ValveClass, 1, Len(ValveClass) - 1)
@@ -379,7 +379,7 @@ Module Module1
             MinMainSize = 5
 
             If Units = "Imperial" Then
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
                 WeightFactor = 2.20462 'Convert Kg to Lbs
                 WeightSign = "lb"
                 DataBaseName1 = "Vlsc5_Imperial_" & Mid(ValveClass, 1, Len(ValveClass) - 1)

@@ -111,7 +111,7 @@ Partial Module Module1
             ' 22.0462 lb). The metric factor of 1 leaves masses as stored.
             If Units = "Imperial" Then ' Select the Measurement Units as Imperial 
                 'Settings 
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
 
                 'Units Spesific Variables
                 WeightFactor = 2.20462
@@ -267,7 +267,7 @@ Partial Module Module1
 
             If Units = "Imperial" Then ' Select the Measurement Units as Imperial 
                 'Settings 
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
 
                 'Units Spesific Variables
                 WeightFactor = 2.20462
@@ -374,7 +374,7 @@ Partial Module Module1
 
             If Units = "Imperial" Then ' Select the Measurement Units as Imperial 
                 'Settings 
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
 
                 'Units Spesific Variables
                 WeightFactor = 2.20462
@@ -469,7 +469,7 @@ Partial Module Module1
 
             If Units = "Imperial" Then ' Select the Measurement Units as Imperial 
                 'Settings 
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
 
                 'Units Spesific Variables
                 WeightFactor = 2.20462
@@ -565,7 +565,7 @@ Partial Module Module1
 
             If Units = "Imperial" Then ' Select the Measurement Units as Imperial 
                 'Settings 
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
 
                 'Units Spesific Variables
                 WeightFactor = 2.20462
@@ -665,7 +665,7 @@ Partial Module Module1
 
             If Units = "Imperial" Then ' Select the Measurement Units as Imperial 
                 'Settings 
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
 
                 'Units Spesific Variables
                 WeightFactor = 2.20462
@@ -759,7 +759,7 @@ Partial Module Module1
 
             If Units = "Imperial" Then ' Select the Measurement Units as Imperial 
                 'Settings 
-                Inchsign = CStr(Chr(34))
+                Inchsign = Chr(34)
 
                 'Units Spesific Variables
                 WeightFactor = 2.20462
