@@ -769,7 +769,7 @@ Partial Public Class frmPipedata
     Private Sub SupportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         If IsOnline = True Then
-            Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start("http://www.vendor.example/Support/")
+            System.Diagnostics.Process.Start("http://www.vendor.example/Support/")
         Else
             MsgBox("Not online: Support not available")
         End If
@@ -917,7 +917,7 @@ Partial Public Class frmPipedata
     Private Sub ToolStripButton18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton18.Click
 
         If IsOnline = True Then
-            Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start("http://www.vendor.example/Support")
+            System.Diagnostics.Process.Start("http://www.vendor.example/Support")
         Else
             MsgBox("Not online: Support not available")
         End If
@@ -931,7 +931,7 @@ Partial Public Class frmPipedata
     Private Sub ToolStripButton19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton19.Click
 
         If IsOnline = True Then
-            Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start("https://www.vendor.example/10-Software/01-Cyvibex-Pro/VersionHistory/")
+            System.Diagnostics.Process.Start("https://www.vendor.example/10-Software/01-Cyvibex-Pro/VersionHistory/")
         Else
             MsgBox("Not online: Internet not available")
         End If
@@ -945,7 +945,7 @@ Partial Public Class frmPipedata
     Private Sub mnuCheckForUpdates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCheckForUpdates.Click
         If IsOnline = True Then
             A = VersionNumber.Replace(".", "")
-            Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start("http://www.vendor.example/RedirectV12CheckForUpdates2.html")
+            System.Diagnostics.Process.Start("http://www.vendor.example/RedirectV12CheckForUpdates2.html")
         Else
             MsgBox("Not online: Check for Updates is not available")
         End If
