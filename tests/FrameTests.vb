@@ -149,7 +149,7 @@ Public Class FrameTests
         OpenTab("Gpas4")
         Assert.Equal("Pipe 2 Insulation Thickness", MainWindow.Btn6.ToolTipText)
         MainWindow.Btn6_4.PerformClick()
-        Assert.Equal(4, CInt(Module1.InsThk2Index))
+        Assert.Equal(4, Module1.InsThk2Index)
         Assert.Equal("4", CStr(Registry.GetValue(Root & "\Tabs", "InsThk2Index", "")))
     End Sub
 
