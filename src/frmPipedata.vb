@@ -122,17 +122,6 @@ Partial Public Class frmPipedata
         If ActiveTab = "Ptem1" Then
 
             e.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
-
-            Dim myfont As Font
-            myfont = New Font("Segoe UI", 12)
-
-            Dim x1 As Integer = 50
-            Dim y1 As Integer = 60
-
-            'For first column of read text
-            Dim x1w As Integer = 600
-
-            myfont.Dispose()
         End If
 
     End Sub
