@@ -6,7 +6,6 @@ Partial Module Module1
         Dim i, j As Object
         Dim n As Integer
         Dim g As Graphics = Nothing
-        Dim l2 As Pen = New Pen(Color.White)
         Dim fn7 As New Font("Verdana", 16, FontStyle.Bold)
         Dim fn9 As New Font("Verdana", 28, FontStyle.Bold)
         Dim b3 As New SolidBrush(Color.FromArgb(6, 33, 52))
@@ -337,7 +336,6 @@ Partial Module Module1
                     End Using
                 End If
             Next j
-            l2.Dispose()
             g.Dispose()
             ' The finished bitmap is copied to the form in one step, so partial drawing is not
             ' shown.
@@ -350,7 +348,6 @@ Partial Module Module1
             ErrorCatch()
         Finally
             If g IsNot Nothing Then g.Dispose()
-            l2.Dispose()
             fn7.Dispose()
             fn9.Dispose()
             b3.Dispose()

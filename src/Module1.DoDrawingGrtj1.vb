@@ -16,7 +16,6 @@ Partial Module Module1
     Public Sub DoDrawingGrtj1()
         Try
             WhiteBlock()
-            Dim frmVg As New Pen(Color.White)
             Dim frmG As Graphics
             frmG = frmPipedata.CreateGraphics
             If b1 IsNot Nothing Then b1.Dispose()
@@ -277,7 +276,6 @@ Partial Module Module1
                     End Using
                 End If
             Next
-            frmVg.Dispose()
             MyFont.Dispose()
             MyFont1.Dispose()
             myBrush.Dispose()

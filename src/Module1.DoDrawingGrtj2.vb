@@ -17,7 +17,6 @@ Partial Module Module1
         Dim J As Integer
         Try
             Call WhiteBlock()
-            Dim TransparentBlue1 As Pen = New Pen(Color.White)
             Dim picGraph As Graphics
             picGraph = frmPipedata.CreateGraphics()
             If b1 IsNot Nothing Then b1.Dispose()
@@ -240,7 +239,6 @@ Jump15:
                     End Using
                 End If
             Next I
-            TransparentBlue1.Dispose() : TransparentBlue1 = Nothing
             LabelFont.Dispose()
             BigLabelFont.Dispose()
             LabelBrush.Dispose()

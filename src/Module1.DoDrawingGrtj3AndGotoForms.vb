@@ -18,7 +18,6 @@ Partial Module Module1
 
         Try 'REALLY important to put a Try block in any procedure likely to be run from multiple places, as if there IS an error it effects everywhere!
             WhiteBlock()
-            Dim p1 As New System.Drawing.Pen(System.Drawing.Color.White)
 
             'Create a Graphics object by calling CreateGraphics from a Form.
             Dim g As System.Drawing.Graphics
@@ -297,7 +296,6 @@ Partial Module Module1
                     End Using
                 End If
             Next
-            p1.Dispose()
             F0.Dispose()
             F1.Dispose()
             Brush1.Dispose()

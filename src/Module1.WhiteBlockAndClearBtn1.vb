@@ -9,12 +9,8 @@ Partial Module Module1
         Try
             'draw white block to house icons, logo and text
 
-            Dim Warning = New Pen(Color.Red)
             Dim gFx As System.Drawing.Graphics
-            Dim gFontS, gFontL As System.Drawing.Font
             Dim SolidBrush2 As SolidBrush
-            Dim BlueColor As SolidBrush
-            Dim sf, sf1 As System.Drawing.StringFormat
             gFx = frmPipedata.CreateGraphics
 
             ' Create a new bitmap and pass the current formobject
@@ -26,11 +22,6 @@ Partial Module Module1
             ' DrawImage copies it across.
             gFx = Graphics.FromImage(b1)
 
-            gFontS = New System.Drawing.Font("Verdana", 16, FontStyle.Bold)
-            gFontL = New System.Drawing.Font("Verdana", 28, FontStyle.Bold)
-            BlueColor = New SolidBrush(Color.FromArgb(0, 0, 68))
-            sf = New StringFormat(StringFormatFlags.NoClip)
-            sf1 = New StringFormat(StringFormatFlags.NoClip)
             SolidBrush2 = New SolidBrush(Color.White)
             ' This equals the height/width ratio of the 1067 x 690 reference layout: 690 / 1067 =
             ' 0.6467.
@@ -65,23 +56,13 @@ Partial Module Module1
             ' 639.6 = 0.4, and y = 10 + 512 - 300 = 222.
             gFx.TranslateTransform((FormWidth1) / 2 - 533 * Factor, 10 + ((FormHeight1) / 2 - 250 * Factor))
             gFx.ScaleTransform(ScaleFactor, ScaleFactor)
-            sf.LineAlignment = StringAlignment.Near
-            sf.Alignment = StringAlignment.Center
-            sf1.LineAlignment = StringAlignment.Far
-            sf1.Alignment = StringAlignment.Far
 
             ' These sizes are in scaled units, so the rectangle spans 3 x Width x ScaleFactor
             ' pixels. At 1280 wide and a ScaleFactor of 0.72, it runs 2764 px, starting 144 px
             ' left of the x offset.
             gFx.FillRectangle(SolidBrush2, -200, -200, frmPipedata.Width * 3, frmPipedata.Height * 3)
 
-            Warning.Dispose()
-            gFontS.Dispose()
-            gFontL.Dispose()
-            BlueColor.Dispose()
             SolidBrush2.Dispose()
-            sf.Dispose()
-            sf1.Dispose()
 
             ' Only the drawing surface is released here; b1 stays alive for the copy below.
             gFx.Dispose()
