@@ -15,8 +15,7 @@ Partial Module Module1
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 17)) * WeightFactor / 5) * 5
             FormatDim()
             frmPipedata.Label2.Text = "Flange Wt = " + TempString + " " + WeightSign
-            ' Val reads a blank or non-numeric bolt weight as 0, so this line shows 0 where the
-            ' flange weight line above would raise.
+            ' Val reads a blank or non-numeric bolt weight as 0, as for the flange weight above.
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 21)) * WeightFactor / 5) * 5
             FormatDim()
             frmPipedata.Label3.Text = "S/Bolts and Nuts = " + TempString + " " + WeightSign

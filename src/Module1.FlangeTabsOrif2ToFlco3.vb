@@ -351,7 +351,7 @@ Partial Module Module1
         End Try
     End Sub
     ''' <summary>
-    ''' Flange view on the "FlcFlg" tables. Only the upper size clamp applies here.
+    ''' Flange view on the "FlcFlg" tables. MainSize is kept between MinMainSize and the table end.
     ''' </summary>
     Public Sub Flco1()
         Try

@@ -17,7 +17,8 @@ Partial Module Module1
             ' If it is shorter, the out-of-range access lands in the Catch. When ReducedSizeQty is
             ' 0, the loop is skipped and only Btn2 and the status label are set.
             For i = 1 To ReducedSizeQty
-                ' Only 41 buttons exist. Sizes after the 41st still advance c but label nothing.
+                ' Only the first 41 buttons are used. Sizes after the 41st still advance c but label
+                ' nothing.
                 If c = 1 Then frmPipedata.Btn2_1.Text = ReducedSize(i) & ListUnitsSign
                 If c = 2 Then frmPipedata.Btn2_2.Text = ReducedSize(i) & ListUnitsSign
                 If c = 3 Then frmPipedata.Btn2_3.Text = ReducedSize(i) & ListUnitsSign
